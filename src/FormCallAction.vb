@@ -338,6 +338,6 @@ Public Class FormCallAction
 
    Private Sub ButtonEitdParams_Click(sender As Object, e As EventArgs) Handles ButtonEitdParams.Click
       ' Edits to the file only reach the combo the next time the window loads.
-      ShellExecuteSam(Get_PATH_ModelesMsg() & "helpdesk_type.txt", "", False)
+      ShellExecuteMitarix(Get_PATH_ModelesMsg() & "helpdesk_type.txt", "", False)
    End Sub
 End Class

@@ -142,7 +142,7 @@ Public Class FormMain
     Private Sub ButtonDownloadSip_Click(sender As Object, e As EventArgs) Handles ButtonDownloadSip.Click
         DeleteFile(DirExe() & "setup_microsip.exe")
         DownloadFile("https://crm-vendor.example/download/fenvedex/microsip.exe", DirExe() & "setup_microsip.exe")
-        ShellExecuteSam((DirExe() & "setup_microsip.exe"), "", False)
+        ShellExecuteMitarix((DirExe() & "setup_microsip.exe"), "", False)
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
@@ -359,7 +359,7 @@ Public Class FormMain
     End Sub
 
     Private Sub ButtonEitdParams_Click(sender As Object, e As EventArgs) Handles ButtonEitdParams.Click
-        ShellExecuteSam(GetIniFile(), "", False)
+        ShellExecuteMitarix(GetIniFile(), "", False)
     End Sub
 
     Private Sub ButtonSelFile_Click(sender As Object, e As EventArgs) Handles ButtonSelFile.Click
@@ -371,7 +371,7 @@ Public Class FormMain
     End Sub
 
     Private Sub TextBoxPathModelesMsg_DoubleClick(sender As Object, e As EventArgs) Handles TextBoxPathModelesMsg.DoubleClick
-        ShellExecuteSam(TextBoxPathModelesMsg.Text, "", False)
+        ShellExecuteMitarix(TextBoxPathModelesMsg.Text, "", False)
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
@@ -379,7 +379,7 @@ Public Class FormMain
     End Sub
 
     Private Sub TextBoxFileActionJournalAppels_DoubleClick(sender As Object, e As EventArgs) Handles TextBoxFileActionJournalAppels.DoubleClick
-        ShellExecuteSam(TextBoxFileActionJournalAppels.Text, "", False)
+        ShellExecuteMitarix(TextBoxFileActionJournalAppels.Text, "", False)
     End Sub
 
     Private Sub TextBoxSmsModele_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSmsModele.TextChanged
@@ -387,7 +387,7 @@ Public Class FormMain
     End Sub
 
     Private Sub TextBoxSmsModele_DoubleClick(sender As Object, e As EventArgs) Handles TextBoxSmsModele.DoubleClick
-        ShellExecuteSam(TextBoxSmsModele.Text, "", False)
+        ShellExecuteMitarix(TextBoxSmsModele.Text, "", False)
     End Sub
     Private Sub ButtonSuiv_Click(sender As Object, e As EventArgs) Handles ButtonSuiv.Click
         If NumEtape < 6 Then NumEtape += 1
@@ -451,7 +451,7 @@ Public Class FormMain
     End Sub
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
-        ShellExecuteSam("https://crm-vendor.example", "", False)
+        ShellExecuteMitarix("https://crm-vendor.example", "", False)
     End Sub
 
     Private Sub ButtonSelrepPPathG_Click(sender As Object, e As EventArgs) Handles ButtonSelrepPPathG.Click
@@ -498,7 +498,7 @@ Public Class FormMain
     End Sub
 
     Private Sub TextBoxScan_DoubleClick(sender As Object, e As EventArgs) Handles TextBoxScan.DoubleClick
-        ShellExecuteSam(TextBoxScan.Text, "", False)
+        ShellExecuteMitarix(TextBoxScan.Text, "", False)
     End Sub
 
     Private Sub PictureBox1_DoubleClick(sender As Object, e As EventArgs) Handles PictureBox1.DoubleClick

@@ -31,7 +31,7 @@ Public Class FormNotes
         ' LoadFile. The form is shown either way.
         If Err.Number <> 0 Then
             If MsgBox("Impossible de charger la note : " & myfile & vbCrLf & Err.Description & vbCrLf & " L'ouvrir dans Word ?", MsgBoxStyle.Question + vbCritical + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                ShellExecuteSam(myfile, "", False)
+                ShellExecuteMitarix(myfile, "", False)
             End If
         End If
         Me.Visible = True

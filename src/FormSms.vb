@@ -45,7 +45,7 @@ Public Class FormSms
                 If pReponse = "" Then pReponse = "OK"
                 PrintIniFile(pFile, "RESULT", CStr(i), TextBoxNumTel.Text & "," & pReponse)
             Next i
-            ShellExecuteSam(pFile, "", False)
+            ShellExecuteMitarix(pFile, "", False)
 
         Else
 
@@ -181,7 +181,7 @@ Public Class FormSms
         If GET_SMS_FILE_Modeles() = "" Then
             MsgBox("Vous devez définir un fichier contenant les modeles de Sms dans les options.", vbInformation)
         Else
-            ShellExecuteSam(GET_SMS_FILE_Modeles(), "", False)
+            ShellExecuteMitarix(GET_SMS_FILE_Modeles(), "", False)
         End If
     End Sub
 

@@ -169,7 +169,7 @@ Public Class Ribbon1
         Dim Fichiers As List(Of String) = GetallFiles(PATH_ModelesMsg, "*.*")
 
         If Fichiers.Count > 0 Then
-            For v = 0 To Fichiers.Count - 1
+            For v As Integer = 0 To Fichiers.Count - 1
                 ' Option Compare Text makes this test case-insensitive, so "OFT" files are listed
                 ' as well.
                 If InfosNomFichier(Fichiers(v), TypeInfoFichier.InfoFichier_Ext) = "oft" Then
@@ -224,7 +224,7 @@ Public Class Ribbon1
     End Sub
 
     Private Sub ButtonAide_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonAide.Click
-        ShellExecuteSam("https://crm-docs.example/index.php/documentation/", "", False)
+        ShellExecuteMitarix("https://crm-docs.example/index.php/documentation/", "", False)
     End Sub
 
     Private Sub button1_Click(sender As Object, e As RibbonControlEventArgs)
@@ -382,7 +382,7 @@ Public Class Ribbon1
             ' For example, if the cleaned number is 0102030405, a link ending in ?tel=%number%
             ' becomes ?tel=0102030405.
             L = L.Replace("%number%", phone)
-            ShellExecuteSam(L, "", False)
+            ShellExecuteMitarix(L, "", False)
 
         End If
     End Sub

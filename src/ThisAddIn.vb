@@ -95,7 +95,7 @@ Public NotInheritable Class ThisAddIn
         End If
     End Sub
 
-    Private _timer As Timer
+    Friend Shared _timer As Timer
     Private Sub Timer_tick(ByVal sender As Object, ByVal e As EventArgs)
         TimerDeamon()
     End Sub

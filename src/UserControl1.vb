@@ -489,7 +489,7 @@ Public Class UserControl1
         objWriter.Close()
 
         'OPEN FILE
-        ShellExecuteSam(strFilePath)
+        ShellExecuteMitarix(strFilePath)
 
         'CLOSING ATTENDRE FORM   
         On Error Resume Next
@@ -597,7 +597,7 @@ Public Class UserControl1
         ' the double-click do nothing.
         Dim myShell As String = ListViewSms.SelectedItems(0).SubItems(3).Text
         If IsFileExist(myShell) Then
-            ShellExecuteSam("notepad", myShell)
+            ShellExecuteMitarix("notepad", myShell)
         End If
         On Error GoTo 0
     End Sub
@@ -953,7 +953,7 @@ Public Class UserControl1
                 If myExt = "xlsx" Then
                     OpenMyExcelFile(Currentfolder & ListViewFiles.SelectedItems(0).Text)
                 Else
-                    ShellExecuteSam(Currentfolder & ListViewFiles.SelectedItems(0).Text)
+                    ShellExecuteMitarix(Currentfolder & ListViewFiles.SelectedItems(0).Text)
                 End If
 
             End If
@@ -965,7 +965,7 @@ Public Class UserControl1
     End Sub
 
     Private Sub ToolStripMenuItemScanOptions_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItemScanOptions.Click
-        ShellExecuteSam(Get_PATH_Scan, , True)
+        ShellExecuteMitarix(Get_PATH_Scan, , True)
     End Sub
 
     Private Sub TextBoxContactSociete_TextChanged_2(sender As Object, e As EventArgs) Handles TextBoxContactSociete.TextChanged
@@ -993,7 +993,7 @@ Public Class UserControl1
         ' step with this.
         Dim myFirst As String = InfosNomFichier(Get_PATH_Scan, TypeInfoFichier.InfoFichier_Chemin) & "app\naps2.console.exe"
         Dim myParam = " -o """ & DirExe() & "scan.pdf"" --progress"
-        ShellExecuteSam(myFirst, myParam, True)
+        ShellExecuteMitarix(myFirst, myParam, True)
 
         Dim MyerainerAppels As Long
         Do While Not IsFileExist(DirExe() & "scan.pdf")
@@ -1207,7 +1207,7 @@ Public Class UserControl1
     End Sub
 
     Private Sub ButtonPath_Click(sender As Object, e As EventArgs) Handles ButtonPath.Click
-        ShellExecuteSam(ButtonPath.Text)
+        ShellExecuteMitarix(ButtonPath.Text)
     End Sub
 
     Private Sub ListViewFiles_SelectedIndexChanged_2(sender As Object, e As EventArgs) Handles ListViewFiles.SelectedIndexChanged
@@ -1234,7 +1234,7 @@ Public Class UserControl1
             End If
             LoadFiles()
         Else
-            ShellExecuteSam(Currentfolder & ListViewFiles.SelectedItems(0).Text)
+            ShellExecuteMitarix(Currentfolder & ListViewFiles.SelectedItems(0).Text)
         End If
     End Sub
 

@@ -323,7 +323,9 @@ Module Utils
         Dim MystringBuilder As New System.Text.StringBuilder(500)
         Dim llReturnedStringLength As Integer
 
-        llReturnedStringLength = GetPrivateProfileString(aSection, aKey, defValue, MystringBuilder, MystringBuilder.Capacity, TheIniFile)
+        Dim IniFile As New IniFile()
+        IniFile.Load(TheIniFile, False)
+        MystringBuilder.Append(If(IniFile.GetKeyValue(aSection, aKey), defValue))
         Dim MyEncoder As New System.Text.UTF8Encoding()
 
         Dim MyBytes() As Byte
@@ -411,7 +413,7 @@ Module Utils
         '
         dir = System.Reflection.Assembly.GetExecutingAssembly.Location
         i = dir.Length - 1
-        Do Until dir.Substring(i, 1) = "\"
+        Do Until dir.Substring(i, 1) Like "[\/]"
             i = i - 1
         Loop
         dir = dir.Substring(0, i) & "\"
@@ -446,7 +448,7 @@ Module Utils
         On Error GoTo 0
     End Function
 
-    Public Function ShellExecuteMitarix(ByVal aFile As String, ByVal Params As String, Optional ByVal HidenProcess As Boolean = False) As Boolean
+    Public Function ShellExecuteMitarix(ByVal aFile As String, Optional ByVal Params As String = "", Optional ByVal HidenProcess As Boolean = False) As Boolean
 
         On Error Resume Next
 
@@ -1854,6 +1856,10 @@ ContinueForEach:
         objExplorer.ShowPane(OlPane.olNavigationPane, False)
     End Sub
 
+
+    Public Sub SetListingDefaultFolder(ByVal aDefaultFolder As String)
+        getOutlook.ActiveExplorer.CurrentFolder = getOutlook.Session.GetDefaultFolder([Enum].Parse(GetType(OlDefaultFolders), aDefaultFolder))
+    End Sub
 
     Public Sub GoToContacts()
         getOutlook.Session.GetDefaultFolder(OlDefaultFolders.olFolderContacts).Display()

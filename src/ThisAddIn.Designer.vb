@@ -103,7 +103,7 @@ Partial Public NotInheritable Class ThisAddIn
     Protected Overrides Sub OnShutdown()
         Me.CustomTaskPanes.Dispose()
 
-        Utils.mFormDebug.Close()
+        If Utils.mFormDebug IsNot Nothing Then Utils.mFormDebug.Close()
         Utils.mFormDebug = Nothing
         Utils.myFormWait = Nothing
         Utils.myFormNotes = Nothing

@@ -3,11 +3,13 @@ Imports System.Reflection
 ''' <summary>
 ''' Answers the message boxes and input boxes the add-in opens while a test runs, from a WinForms
 ''' Timer: each MsgBox takes the next MsgBoxResult given (else OK, or No when it asks), each
-''' InputBox the next String (Nothing cancels). What they said is kept in Messages.
+''' InputBox the next String (Nothing cancels); the windows named in Close are closed. What they
+''' said is kept in Messages, a closed window as [its type name].
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
     Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Close As New List(Of String)
     Private ReadOnly Answers As Queue(Of Object)
     Private ReadOnly Ticker As New Timer With {.Interval = 50}
 
@@ -25,7 +27,10 @@ Public Class Dialogs
     Private Sub Answer(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible Then Continue For
-            If f.GetType().Name = "MessageBoxForm" Then
+            If Close.Contains(f.GetType().Name) Then
+                Messages.Add("[" & f.GetType().Name & "]")
+                f.Close()
+            ElseIf f.GetType().Name = "MessageBoxForm" Then
                 Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
                 Dim buttons = CType(f.GetType().GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), MessageBoxButtons)
                 Messages.Add(text)

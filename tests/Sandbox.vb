@@ -20,6 +20,8 @@ Public Class Sandbox
         Utils.collContactsNameByPhone = Nothing
         Utils.collContactsFull = Nothing
         Utils.collPhone_1 = Nothing
+        Utils.mFormDebug = Nothing
+        ThisAddIn._timer = Nothing
     End Sub
 
     ''' <summary>A folder of the sandbox, created, ending with a separator as the add-in's paths do.</summary>

@@ -137,6 +137,7 @@ Public Class FormCallAction
             ContactSelect.BusinessTelephoneNumber = TextBoxContactPhone.Text
             ContactSelect.MobileTelephoneNumber = TextBoxContactMobile.Text
             ContactSelect.Body = RichTextBox1.Text
+            ContactSelect.Save()
 
          Catch ex As System.Exception
          End Try

@@ -57,7 +57,7 @@ Public Class FormMain
         TextBoxFileActionJournalAppels.Text = GET_FileJournal_actions()
         TextBoxSmsModele.Text = GET_SMS_FILE_Modeles()
         TextBoxExcelPassword.Text = Get_Excel_PASS()
-        CheckBoxPluginG.Checked = Get_DarkMode()
+        CheckBoxPluginG.Checked = Get_Plugin_G_CheckBox()
         CheckBoxPluginGNotif.Checked = Get_Plugin_G_CheckBoxNotif()
         TextBoxPluginGPath.Text = Get_Plugin_G_Path()
         TextBoxNotifG.Text = Get_Plugin_G_Notif()

@@ -116,9 +116,9 @@ Public Class FormSms
             ' they stay linked.
             Dim pDate As String = GetDateInfo()
 
-            PrintIniFile(pChaine & NumTel & ".ini", "Sms_TITRES", pDate, TextBoxTitre.Text)
-            PrintIniFile(pChaine & NumTel & ".ini", "SMS_DATES", pDate, TextBoxDate.Text)
-            PrintIniFile(pChaine & NumTel & ".ini", "SMS_AUTEURS", pDate, TextBoxAuteur.Text)
+            PrintIniFile(pChaine & "sms.ini", "Sms_TITRES", pDate, TextBoxTitre.Text)
+            PrintIniFile(pChaine & "sms.ini", "SMS_DATES", pDate, TextBoxDate.Text)
+            PrintIniFile(pChaine & "sms.ini", "SMS_AUTEURS", pDate, TextBoxAuteur.Text)
             pFich = My.Computer.FileSystem.OpenTextFileWriter(pChaine & pDate & ".txt", True)
             pFich.WriteLine(TextBoxSms.Text)
             pFich.Close()

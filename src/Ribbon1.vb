@@ -392,6 +392,14 @@ Public Class Ribbon1
         Dim Coll As New Collection
         Dim item As Object
 
+        Dim CurrentMailItem As Microsoft.Office.Interop.Outlook.MailItem = GetSelectedEmailObj()
+        If CurrentMailItem IsNot Nothing Then
+            HelpDeskSendResponse(CurrentMailItem, "", "", False)
+        End If
+    End Sub
+
+    Private Sub ButtonExportPj_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonExportPj.Click
+        ThisAddIn.CustomPanel.ExporterPj()
     End Sub
 
 

@@ -40,6 +40,7 @@ Public Class UserControl1
             Exit Sub
         End If
         myFormNotes = New FormNotes
+        myFormNotes.StartNOte(TextBoxContactMail.Text, TextBoxContactSociete.Text)
     End Sub
 
     Private Sub ToolStripButtonEDitContact_Click(sender As Object, e As EventArgs)
@@ -187,6 +188,7 @@ Public Class UserControl1
             ContactSelect.BusinessTelephoneNumber = TextBoxContactPhone.Text
             ContactSelect.MobileTelephoneNumber = TextBoxContactMobile.Text
             ContactSelect.Body = RichTextBox1.Text
+            ContactSelect.Save()
         End If
         Call SaveInterface()
         Call LoadFiles()
@@ -1102,7 +1104,10 @@ Public Class UserControl1
             Dim oSheet As Object
             Dim oRng As Object
             'Getobject requires Excel to be loaded in the ROT.
-            oXL = GetObject(, "excel.application")
+            Try
+                oXL = GetObject(, "excel.application")
+            Catch
+            End Try
 
             If oXL Is Nothing Then
                 oXL = New Excel.Application

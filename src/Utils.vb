@@ -467,8 +467,14 @@ Module Utils
             End If
             Proc.StartInfo = procStartInfo
             Proc.WaitForExit()
+            Err.Clear()
             Process.Start(aFile, Params)
 
+        End If
+        ' Mono cannot shell-execute a document or a page: the desktop's opener takes it.
+        If Err.Number <> 0 And Environment.OSVersion.Platform = PlatformID.Unix Then
+            Err.Clear()
+            Process.Start("xdg-open", """" & Replace(IIf(Params = "", aFile, Trim(Params)), "\", "/") & """")
         End If
         ShellExecuteMitarix = True
         If Err.Number <> 0 Then ShellExecuteMitarix = False
@@ -1641,7 +1647,7 @@ error_handler:
         If LastMsgModele2 = "" Then Exit Sub
         FileName = Utils.Get_PATH_ModelesMsg() & LastMsgModele2 & ".oft"
         MsgBox("Utiliser le menu Enregistrez-sous et sélectionnez 'Modele Outlook .oft'", vbInformation)
-        ShellExecute(0, "open", FileName, "", "", 1)
+        ShellExecuteMitarix(FileName)
     End Sub
 
     Public Function getOutlook() As Outlook.Application

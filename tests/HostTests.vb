@@ -35,6 +35,7 @@ Public Class HostTests
     Public Sub ALaterStartAsksNothingAndClosingRunsTheShutdown()
         Box.SetOption("FIRST_SHELL", Now)
         Utils.PrintIniFile(Utils.GetIniFile(), "LICENCE", "CHECK_DATE", Now)
+        Utils.mFormDebug = Nothing
         Using answers As New Dialogs()
             Dim host = StartHost()
             Utils.myFormSms = New FormSms()

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' A test's own world: a settings folder (XDG_CONFIG_HOME, never the user's), a new mailbox opened
 ''' by the Outlook stand-in and handed to the add-in as Startup does, and the add-in's shared state
-''' cleared. Dispose closes the windows left open and deletes it all.
+''' cleared; the desktop's opener (xdg-open) only notes what it is given, in Opened. Dispose closes
+''' the windows left open and deletes it all.
 ''' </summary>
 Public Class Sandbox
     Implements IDisposable
@@ -11,6 +12,10 @@ Public Class Sandbox
     Public Sub New()
         Directory.CreateDirectory(Root)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Root, "config"))
+        Dim opener = Path.Combine(Folder("opener"), "xdg-open")
+        File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & Path.Combine(Root, "opened.log") & "'" & vbLf)
+        Process.Start("chmod", "+x " & opener).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(opener) & ":" & Environment.GetEnvironmentVariable("PATH"))
         Outlook = New Outlook.Application(Path.Combine(Root, "mailbox"))
         Utils.mOutlook = Outlook
         Utils.PstFolderContact = Nothing
@@ -20,13 +25,40 @@ Public Class Sandbox
         Utils.collContactsNameByPhone = Nothing
         Utils.collContactsFull = Nothing
         Utils.collPhone_1 = Nothing
-        Utils.mFormDebug = Nothing
         ThisAddIn._timer = Nothing
     End Sub
 
     ''' <summary>A folder of the sandbox, created, ending with a separator as the add-in's paths do.</summary>
     Public Function Folder(name As String) As String
         Return Directory.CreateDirectory(Path.Combine(Root, name)).FullName & "/"
+    End Function
+
+    ''' <summary>What the desktop's opener was given, waiting a little for it.</summary>
+    Public Function Opened(Optional expected As Integer = 1) As String()
+        Dim log = Path.Combine(Root, "opened.log")
+        For i = 1 To 50
+            If File.Exists(log) AndAlso File.ReadAllLines(log).Length >= expected Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return If(File.Exists(log), File.ReadAllLines(log), {})
+    End Function
+
+    ''' <summary>Starts the add-in in the host as a later start does: no first-run questions.</summary>
+    Public Function StartHost() As OutlookHost
+        SetOption("FIRST_SHELL", Now)
+        SetOption("REG", Now)
+        Utils.PrintIniFile(Utils.GetIniFile(), "LICENCE", "CHECK_DATE", Now)
+        Return OutlookHost.Start(Path.Combine(Root, "mailbox"), GetType(ThisAddIn).Assembly.Location)
+    End Function
+
+    ''' <summary>The task pane shown as the host shows it, past the licence check, its contacts reloaded (F5).</summary>
+    Public Function ShowPanel() As UserControl1
+        SetOption("REG", Now)
+        Dim f As New Form With {.Width = 420, .Height = 800}
+        f.Controls.Add(ThisAddIn.CustomPanel)
+        f.Show()
+        Ui.Key(ThisAddIn.CustomPanel.ComboBoxContacts, Keys.F5)
+        Return ThisAddIn.CustomPanel
     End Function
 
     ''' <summary>Writes an option of FenveDex.ini, as the options dialog saves it.</summary>
@@ -45,17 +77,21 @@ Public Class Sandbox
         Return c
     End Function
 
-    Public Function AddMail(subject As String, from As String, Optional body As String = "") As Outlook.MailItem
+    Public Function AddMail(subject As String, from As String, Optional body As String = "", Optional attachment As String = Nothing) As Outlook.MailItem
         Dim m As Outlook.MailItem = Outlook.Session.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderInbox).Items.Add()
         m.Subject = subject
         m.SenderEmailAddress = from
         m.Body = body
         m.ReceivedTime = Now
         m.Save()
+        If attachment IsNot Nothing Then
+            File.WriteAllText(Path.Combine(Folder("mailbox/Inbox/" & m.EntryID & ".files"), attachment), "contenu de " & attachment)
+        End If
         Return m
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ThisAddIn.CustomPanel.Parent = Nothing
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next

@@ -74,9 +74,9 @@ Namespace Microsoft.Office.Interop.Outlook
             ReadingPane.Text = ""
         End Sub
 
-        ''' <summary>Selects the items at these list positions (0-based), as a click does.</summary>
+        ''' <summary>Shows the folder as it is now and selects the items at these positions (0-based), as a click does.</summary>
         Public Sub SelectItems(ParamArray indices As Integer())
-            ItemList.SelectedIndices.Clear()
+            ShowItems()
             For Each i In indices
                 ItemList.SelectedIndices.Add(i)
             Next

@@ -141,7 +141,7 @@ Public Class FormMain
 
     Private Sub ButtonDownloadSip_Click(sender As Object, e As EventArgs) Handles ButtonDownloadSip.Click
         DeleteFile(DirExe() & "setup_microsip.exe")
-        DownloadFile("https://crm-vendor.example/download/fenvedex/microsip.exe", DirExe() & "setup_microsip.exe")
+        DownloadFile(Get_Vendor_URL() & "download/fenvedex/microsip.exe", DirExe() & "setup_microsip.exe")
         ShellExecuteMitarix((DirExe() & "setup_microsip.exe"), "", False)
     End Sub
 
@@ -238,7 +238,7 @@ Public Class FormMain
         Dim NewFormatClient As String
         NewFormatClient = LCase(Replace(TextBoxLicenceUser.Text, " ", "_"))
         Dim ddd As String
-        ddd = "https://crm-vendor.example/index.php/fenvedex-licence/?client=" & NewFormatClient & "&password=" & TextBoxLicencePass.Text & "&computer_name=" & GetComputerName()
+        ddd = Get_Vendor_URL() & "index.php/fenvedex-licence/?client=" & NewFormatClient & "&password=" & TextBoxLicencePass.Text & "&computer_name=" & GetComputerName()
         AddDebugMessage(Replace(ddd, "&password=" & TextBoxLicencePass.Text & "&", "&password=****&"))
         url = New Uri(ddd)
 

@@ -78,7 +78,7 @@ Public Class FormSms
         If TextBoxNumTel.Text = "" Then Exit Function
 
         Dim Num_tel As String = CleanPhoneNumber(TextBoxNumTel.Text)
-        Dim UrlSMS As String = "https://api.ecampaign.prosoluce.fr/send_sms.php?user=" & Get_SMS_USER() & "&pass=" & Get_SMS_PASS() & "&sender=" & Get_SMS_NAME() & "&route=11&message=" & SmsText & "&code[]=33&number[]=" & Num_tel
+        Dim UrlSMS As String = Get_SMS_URL() & "send_sms.php?user=" & Get_SMS_USER() & "&pass=" & Get_SMS_PASS() & "&sender=" & Get_SMS_NAME() & "&route=11&message=" & SmsText & "&code[]=33&number[]=" & Num_tel
 
         ' The password is masked before logging. The match needs "&" after it, which the following
         ' sender parameter supplies.
@@ -105,6 +105,7 @@ Public Class FormSms
             message_reponse = Split(reponse, "<message>")
             pReponse = message_reponse(1)
             message_reponse = Split(pReponse, "</message>")
+            pReponse = message_reponse(0)
         Catch ex As Exception
 
         End Try

@@ -1780,7 +1780,7 @@ ContinueForEach:
 
         Dim File As New WebClient
         Dim pagehtml As Byte()
-        Dim adresse As New Uri("https://updates.example/download/crm/version.txt")
+        Dim adresse As New Uri(Get_Update_URL() & "version.txt")
         Dim html As String
 
         Dim oResults As Long = 0
@@ -1802,7 +1802,7 @@ ContinueForEach:
                 Exit Function
             End If
 
-            Dim updateURL = "https://updates.example/download/crm/setup.zip"
+            Dim updateURL = Get_Update_URL() & "setup.zip"
             ShellExecuteMitarix(updateURL, "")
             MsgBox("Quittez Outlook et lancer le programme d'installation.", vbInformation)
             On Error GoTo 0
@@ -1898,6 +1898,18 @@ ContinueForEach:
 
     Public Function GET_FileJournal_actions() As String
         GET_FileJournal_actions = ReadIniFile(GetIniFile, "OPTIONS", "TextBoxFileActionJournalAppels", "")
+    End Function
+
+    Public Function Get_SMS_URL() As String
+        Get_SMS_URL = ReadIniFile(GetIniFile, "OPTIONS", "SMS_URL", "https://api.ecampaign.prosoluce.fr/")
+    End Function
+
+    Public Function Get_Update_URL() As String
+        Get_Update_URL = ReadIniFile(GetIniFile, "OPTIONS", "UPDATE_URL", "https://updates.example/download/crm/")
+    End Function
+
+    Public Function Get_Vendor_URL() As String
+        Get_Vendor_URL = ReadIniFile(GetIniFile, "OPTIONS", "VENDOR_URL", "https://crm-vendor.example/")
     End Function
 
     Public Function Get_SMS_USER() As String

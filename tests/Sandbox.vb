@@ -8,6 +8,7 @@ Public Class Sandbox
     Implements IDisposable
     Public ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "fenvedex-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Outlook As Outlook.Application
+    Private ReadOnly Started As New List(Of Process)
 
     Public Sub New()
         Directory.CreateDirectory(Root)
@@ -61,6 +62,41 @@ Public Class Sandbox
         Return ThisAddIn.CustomPanel
     End Function
 
+    ''' <summary>A stand-in program of bin/ (e.g. "webservices/webservices.exe"), stopped by Dispose.</summary>
+    Public Function Run(program As String, arguments As String) As Process
+        Dim p = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../bin", program) & """ " & arguments) With {.UseShellExecute = False})
+        Started.Add(p)
+        Return p
+    End Function
+
+    ''' <summary>
+    ''' The web services stand-in on a free port of 127.0.0.1, its folder "services", with the SMS
+    ''' account acme/secret; the add-in's server settings point at it.
+    ''' </summary>
+    Public Function StartServices() As String
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Run("webservices/webservices.exe", port & " acme secret """ & Folder("services") & """")
+        Dim url = "http://127.0.0.1:" & port & "/"
+        For i = 1 To 100
+            Try
+                Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
+                End Using
+                Exit For
+            Catch
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        SetOption("SMS_URL", url)
+        SetOption("UPDATE_URL", url & "download/crm/")
+        SetOption("VENDOR_URL", url)
+        SetOption("TextBoxSmsUser", "acme")
+        SetOption("TextBoxSmsPass", "secret")
+        Return Folder("services")
+    End Function
+
     ''' <summary>Writes an option of FenveDex.ini, as the options dialog saves it.</summary>
     Public Sub SetOption(key As String, value As String)
         Utils.PrintIniFile(Utils.GetIniFile(), "OPTIONS", key, value)
@@ -91,6 +127,9 @@ Public Class Sandbox
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each p In Started
+            If Not p.HasExited Then p.Kill()
+        Next
         ThisAddIn.CustomPanel.Parent = Nothing
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()

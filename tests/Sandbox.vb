@@ -62,7 +62,7 @@ Public Class Sandbox
         Return ThisAddIn.CustomPanel
     End Function
 
-    ''' <summary>A stand-in program of bin/ (e.g. "webservices/webservices.exe"), stopped by Dispose.</summary>
+    ''' <summary>A stand-in program of bin/ (e.g. "webservices/webservices.exe") or at a full path, stopped by Dispose.</summary>
     Public Function Run(program As String, arguments As String) As Process
         Dim p = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../bin", program) & """ " & arguments) With {.UseShellExecute = False})
         Started.Add(p)
@@ -95,6 +95,29 @@ Public Class Sandbox
         SetOption("TextBoxSmsUser", "acme")
         SetOption("TextBoxSmsPass", "secret")
         Return Folder("services")
+    End Function
+
+    ''' <summary>The softphone stand-in copied into the folder "sip", the options pointing at it.</summary>
+    Public Function InstallSoftphone() As String
+        Dim sip = Folder("sip")
+        For Each f In {"microsip.exe", "microsip.exe.config"}
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../bin/microsip", f), sip & f)
+        Next
+        SetOption("TextBoxSipExe", sip & "microsip.exe")
+        SetOption("TextBoxSipExeCall", sip & "microsip.exe")
+        Return sip
+    End Function
+
+    ''' <summary>The [CALLS] values of the softphone's microsip.ini, waiting a little for the count.</summary>
+    Public Function Calls(Optional expected As Integer = 1) As String()
+        Dim ini = Path.Combine(Root, "sip", "microsip.ini")
+        Dim found As String() = {}
+        For i = 1 To 100
+            If File.Exists(ini) Then found = File.ReadAllLines(ini).SkipWhile(Function(l) l <> "[CALLS]").Skip(1).TakeWhile(Function(l) Not l.StartsWith("[")).Select(Function(l) l.Split("="c)(1)).ToArray()
+            If found.Length >= expected Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return found
     End Function
 
     ''' <summary>Writes an option of FenveDex.ini, as the options dialog saves it.</summary>
@@ -130,6 +153,7 @@ Public Class Sandbox
         For Each p In Started
             If Not p.HasExited Then p.Kill()
         Next
+        If File.Exists(Path.Combine(Root, "sip", "microsip.exe")) Then Run(Path.Combine(Root, "sip", "microsip.exe"), "/exit").WaitForExit()
         ThisAddIn.CustomPanel.Parent = Nothing
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()

@@ -10,6 +10,10 @@ Public Module Ui
         Raise(control, "OnKeyDown", New KeyEventArgs(keyData))
     End Sub
 
+    Public Sub KeyUp(control As Control, keyData As Keys)
+        Raise(control, "OnKeyUp", New KeyEventArgs(keyData))
+    End Sub
+
     Public Sub DoubleClick(control As Control)
         Raise(control, "OnDoubleClick", EventArgs.Empty)
     End Sub

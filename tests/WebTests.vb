@@ -128,6 +128,25 @@ Public Class WebTests
     End Sub
 
     <Fact>
+    Public Sub TheSoftphoneInstallerIsDownloadedAndStarted()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../bin/microsip/microsip.exe"), Services & "microsip.exe")
+        Dim form As New FormMain()
+        form.Show()
+        form.TabChemins.SelectedTab = form.TabPage2
+        form.ButtonDownloadSip.PerformClick()
+        Dim setup = Utils.DirExe() & "setup_microsip.exe"
+        Assert.Equal(File.ReadAllBytes(Services & "microsip.exe"), File.ReadAllBytes(setup))
+        Dim started = False
+        For i = 1 To 50
+            started = Process.GetProcesses().Any(Function(p) p.ProcessName = "microsip")
+            If started Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Box.Run(setup, "/exit").WaitForExit()
+        Assert.True(started)
+    End Sub
+
+    <Fact>
     Public Sub TheLicenceServerRefusesAndTheCopyStaysUnregistered()
         Dim form As New FormMain()
         form.Show()

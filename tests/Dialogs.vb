@@ -10,6 +10,8 @@ Public Class Dialogs
     Implements IDisposable
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Close As New List(Of String)
+    ''' <summary>The text each InputBox offered.</summary>
+    Public ReadOnly Defaults As New List(Of String)
     Private ReadOnly Answers As Queue(Of Object)
     Private ReadOnly Ticker As New Timer With {.Interval = 50}
 
@@ -37,6 +39,7 @@ Public Class Dialogs
                 f.DialogResult = NextAnswer(If(buttons = MessageBoxButtons.OK, MsgBoxResult.Ok, MsgBoxResult.No))
             ElseIf f.GetType() Is GetType(Form) AndAlso f.Controls.OfType(Of TextBox).Any() AndAlso f.AcceptButton IsNot Nothing Then
                 Messages.Add(f.Controls.OfType(Of Label).First().Text)
+                Defaults.Add(f.Controls.OfType(Of TextBox).First().Text)
                 Dim reply = NextAnswer(Of String)("")
                 If reply Is Nothing Then
                     f.DialogResult = DialogResult.Cancel

@@ -58,6 +58,7 @@ Public Class Sandbox
         Dim f As New Form With {.Width = 420, .Height = 800}
         f.Controls.Add(ThisAddIn.CustomPanel)
         f.Show()
+        ThisAddIn.CustomPanel.TabControlHaut.SelectedIndex = 0
         Ui.Key(ThisAddIn.CustomPanel.ComboBoxContacts, Keys.F5)
         Return ThisAddIn.CustomPanel
     End Function

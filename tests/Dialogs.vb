@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' Answers the message boxes and input boxes the add-in opens while a test runs, from a WinForms
 ''' Timer: each MsgBox takes the next MsgBoxResult given (else OK, or No when it asks), each
-''' InputBox the next String (Nothing cancels); the windows named in Close are closed. What they
+''' InputBox the next String (else it keeps its text; Nothing cancels); the windows named in Close are closed. What they
 ''' said is kept in Messages, a closed window as [its type name].
 ''' </summary>
 Public Class Dialogs
@@ -40,7 +40,7 @@ Public Class Dialogs
             ElseIf f.GetType() Is GetType(Form) AndAlso f.Controls.OfType(Of TextBox).Any() AndAlso f.AcceptButton IsNot Nothing Then
                 Messages.Add(f.Controls.OfType(Of Label).First().Text)
                 Defaults.Add(f.Controls.OfType(Of TextBox).First().Text)
-                Dim reply = NextAnswer(Of String)("")
+                Dim reply = NextAnswer(Of String)(f.Controls.OfType(Of TextBox).First().Text)
                 If reply Is Nothing Then
                     f.DialogResult = DialogResult.Cancel
                 Else

@@ -1,8 +1,8 @@
 ''' <summary>
 ''' A test's own world: a settings folder (XDG_CONFIG_HOME, never the user's), a new mailbox opened
 ''' by the Outlook stand-in and handed to the add-in as Startup does, and the add-in's shared state
-''' cleared; the desktop's opener (xdg-open) only notes what it is given, in Opened. Dispose closes
-''' the windows left open and deletes it all.
+''' cleared; the desktop's opener (xdg-open, and explorer for folders) only notes what it is given,
+''' in Opened. Dispose closes the windows left open and deletes it all.
 ''' </summary>
 Public Class Sandbox
     Implements IDisposable
@@ -15,7 +15,8 @@ Public Class Sandbox
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Root, "config"))
         Dim opener = Path.Combine(Folder("opener"), "xdg-open")
         File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & Path.Combine(Root, "opened.log") & "'" & vbLf)
-        Process.Start("chmod", "+x " & opener).WaitForExit()
+        File.Copy(opener, Path.Combine(Path.GetDirectoryName(opener), "explorer"))
+        Process.Start("chmod", "+x " & opener & " " & Path.Combine(Path.GetDirectoryName(opener), "explorer")).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(opener) & ":" & Environment.GetEnvironmentVariable("PATH"))
         Outlook = New Outlook.Application(Path.Combine(Root, "mailbox"))
         Utils.mOutlook = Outlook

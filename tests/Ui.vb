@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>What a user does to a control that has no PerformClick: keys and double-clicks.</summary>
+''' <summary>What a user does to a control that has no PerformClick: keys, double-clicks, leaving, a drop.</summary>
 Public Module Ui
     Private Sub Raise(control As Control, method As String, e As EventArgs)
         GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
@@ -12,6 +12,18 @@ Public Module Ui
 
     Public Sub KeyUp(control As Control, keyData As Keys)
         Raise(control, "OnKeyUp", New KeyEventArgs(keyData))
+    End Sub
+
+    Public Sub KeyPress(control As Control, c As Char)
+        Raise(control, "OnKeyPress", New KeyPressEventArgs(c))
+    End Sub
+
+    Public Sub Leave(control As Control)
+        Raise(control, "OnLeave", EventArgs.Empty)
+    End Sub
+
+    Public Sub Drop(control As Control)
+        Raise(control, "OnDragDrop", New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
     End Sub
 
     Public Sub DoubleClick(control As Control)

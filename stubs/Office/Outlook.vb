@@ -431,7 +431,7 @@ Namespace Microsoft.Office.Interop.Outlook
         Public Sub Save()
             If File Is Nothing Then
                 If ParentFolder Is Nothing Then ParentFolder = App.Session.GetDefaultFolder(DefaultFolder)
-                File = Path.Combine(ParentFolder.Dir, Guid.NewGuid().ToString("N").Substring(0, 12) & ".item")
+                File = Path.Combine(ParentFolder.Dir, Now.ToString("yyyyMMddHHmmssfff") & "-" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".item")
             End If
             IO.File.WriteAllText(File, ToText())
         End Sub

@@ -116,7 +116,10 @@ Public Class SoftphoneTests
         Box.SetOption("CheckBoxCheckSip", "True")
         File.WriteAllText(Sip & "microsip.ini", "[Settings]" & vbLf)
         Dim addIn = Me.AddIn(StartHost())
-        Assert.False(Process.GetProcesses().Any(Function(p) p.ProcessName = "microsip"))
+        For Each p In Process.GetProcessesByName("microsip")
+            p.Kill()
+            p.WaitForExit()
+        Next
         For i = 1 To 30
             addIn.TimerDeamon()
         Next

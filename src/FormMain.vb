@@ -180,7 +180,7 @@ Public Class FormMain
                 TextBoxPathSms.Text = VerifRepertoire((aFolder & "sms\"), True)
                 TextBoxTelLog.Text = VerifRepertoire((aFolder & "tel\"), True)
                 TextBoxAvatarPath.Text = VerifRepertoire((aFolder & "avatars\"), True)
-                TextBoxScan.Text = VerifRepertoire((aFolder & "scan\") & "NAPS2.Portable.exe", True)
+                TextBoxScan.Text = VerifRepertoire((aFolder & "scan\"), True) & "NAPS2.Portable.exe"
                 TextBoxFileActionJournalAppels.Text = VerifRepertoire((aFolder & "tel\"), True) & "actions_Tel.txt"
                 On Error Resume Next
                 Dim writer As New System.IO.StreamWriter(TextBoxFileActionJournalAppels.Text, True)

@@ -4,12 +4,14 @@ Imports System.Reflection
 ''' Answers the message boxes and input boxes the add-in opens while a test runs, from a WinForms
 ''' Timer: each MsgBox takes the next MsgBoxResult given (else OK, or No when it asks), each
 ''' InputBox the next String (else it keeps its text; Nothing cancels); the windows named in Close are closed. What they
-''' said is kept in Messages, a closed window as [its type name].
+''' said is kept in Messages, a closed window as [its type name]. A window whose title is in Handle
+''' is given to its action.
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Close As New List(Of String)
+    Public ReadOnly Handle As New Dictionary(Of String, Action(Of Form))
     ''' <summary>The text each InputBox offered.</summary>
     Public ReadOnly Defaults As New List(Of String)
     Private ReadOnly Answers As Queue(Of Object)
@@ -29,7 +31,10 @@ Public Class Dialogs
     Private Sub Answer(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible Then Continue For
-            If Close.Contains(f.GetType().Name) Then
+            If Handle.ContainsKey(f.Text) Then
+                Messages.Add("[" & f.Text & "]")
+                Handle(f.Text)(f)
+            ElseIf Close.Contains(f.GetType().Name) Then
                 Messages.Add("[" & f.GetType().Name & "]")
                 f.Close()
             ElseIf f.GetType().Name = "MessageBoxForm" Then

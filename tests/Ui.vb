@@ -26,6 +26,10 @@ Public Module Ui
         Raise(control, "OnDragDrop", New DragEventArgs(New DataObject(), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
     End Sub
 
+    Public Sub Click(control As Control)
+        Raise(control, "OnClick", EventArgs.Empty)
+    End Sub
+
     Public Sub DoubleClick(control As Control)
         Raise(control, "OnDoubleClick", EventArgs.Empty)
     End Sub

@@ -153,10 +153,12 @@ Namespace Microsoft.Office.Interop.Outlook
                 f.Controls.Add(tree)
                 f.Controls.Add(ok)
                 f.AcceptButton = ok
+                Dim chosen As Folder = Nothing
+                AddHandler tree.AfterSelect, Sub() chosen = tree.SelectedNode.Tag
                 FolderTree.Fill(tree.Nodes, Folders)
                 tree.ExpandAll()
-                If f.ShowDialog() <> DialogResult.OK OrElse tree.SelectedNode Is Nothing Then Return Nothing
-                Return tree.SelectedNode.Tag
+                If f.ShowDialog() <> DialogResult.OK Then Return Nothing
+                Return chosen
             End Using
         End Function
     End Class

@@ -240,17 +240,10 @@ Namespace Microsoft.Office.Interop.Outlook
         End Function
     End Class
 
-    Public Class Folders
+    ''' <summary>A collection as Outlook's are: Count, items from 1, For Each.</summary>
+    Public Class OutlookList(Of T)
         Implements IEnumerable
-        Private ReadOnly App As Application
-        Private ReadOnly Owner As Folder
-        Private ReadOnly List As List(Of Folder)
-
-        Friend Sub New(app As Application, owner As Folder, folders As IEnumerable(Of Folder))
-            Me.App = app
-            Me.Owner = owner
-            List = folders.ToList()
-        End Sub
+        Friend ReadOnly List As New List(Of T)
 
         Public ReadOnly Property Count As Integer
             Get
@@ -258,8 +251,30 @@ Namespace Microsoft.Office.Interop.Outlook
             End Get
         End Property
 
+        Default Public Overridable ReadOnly Property Item(index As Object) As T
+            Get
+                Return List(CInt(index) - 1)
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return List.GetEnumerator()
+        End Function
+    End Class
+
+    Public Class Folders
+        Inherits OutlookList(Of Folder)
+        Private ReadOnly App As Application
+        Private ReadOnly Owner As Folder
+
+        Friend Sub New(app As Application, owner As Folder, folders As IEnumerable(Of Folder))
+            Me.App = app
+            Me.Owner = owner
+            List.AddRange(folders)
+        End Sub
+
         ''' <summary>By 1-based index or by name; a missing name fails as in Outlook.</summary>
-        Default Public ReadOnly Property Item(index As Object) As Folder
+        Default Public Overrides ReadOnly Property Item(index As Object) As Folder
             Get
                 If TypeOf index Is String Then
                     Dim f = List.FirstOrDefault(Function(x) String.Equals(x.Name, index, StringComparison.OrdinalIgnoreCase))
@@ -276,10 +291,6 @@ Namespace Microsoft.Office.Interop.Outlook
             Directory.CreateDirectory(d)
             Return New Folder(App, d, Owner)
         End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     Public Class COMException
@@ -290,26 +301,13 @@ Namespace Microsoft.Office.Interop.Outlook
     End Class
 
     Public Class Items
-        Implements IEnumerable
+        Inherits OutlookList(Of Object)
         Private ReadOnly Owner As Folder
-        Private ReadOnly List As List(Of OutlookItem)
 
         Friend Sub New(owner As Folder, items As IEnumerable(Of OutlookItem))
             Me.Owner = owner
-            List = items.ToList()
+            List.AddRange(items)
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Object) As Object
-            Get
-                Return List(CInt(index) - 1)
-            End Get
-        End Property
 
         ''' <summary>A new item of this folder, written by its Save.</summary>
         Public Function Add(Optional type As Object = Nothing) As Object
@@ -337,16 +335,13 @@ Namespace Microsoft.Office.Interop.Outlook
             Next
             Return Nothing
         End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>What every item shares: its file, its fields, Save, Copy, Move, Delete, SaveAs, Display.</summary>
     Public MustInherit Class OutlookItem
         Friend File As String
         Friend ParentFolder As Folder
+        Private Shared Saved As Integer
         Friend App As Application
         Public Property Subject As String = ""
         Public Property Categories As String = ""
@@ -433,7 +428,7 @@ Namespace Microsoft.Office.Interop.Outlook
         Public Sub Save()
             If File Is Nothing Then
                 If ParentFolder Is Nothing Then ParentFolder = App.Session.GetDefaultFolder(DefaultFolder)
-                File = Path.Combine(ParentFolder.Dir, Now.ToString("yyyyMMddHHmmssfff") & "-" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".item")
+                File = Path.Combine(ParentFolder.Dir, Now.ToString("yyyyMMddHHmmssfffffff") & "-" & Threading.Interlocked.Increment(Saved).ToString("D6") & ".item")
             End If
             IO.File.WriteAllText(File, ToText())
         End Sub
@@ -627,61 +622,27 @@ Namespace Microsoft.Office.Interop.Outlook
     End Class
 
     Public Class Attachments
-        Implements IEnumerable
-        Private ReadOnly List As New List(Of Attachment)
+        Inherits OutlookList(Of Attachment)
 
         Friend Sub New(dir As String)
             If dir IsNot Nothing AndAlso Directory.Exists(dir) Then
                 List.AddRange(From f In Directory.GetFiles(dir) Order By f Select New Attachment With {.Source = f})
             End If
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Object) As Attachment
-            Get
-                Return List(CInt(index) - 1)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     Public Class Explorers
-        Implements IEnumerable
+        Inherits OutlookList(Of Explorer)
         Private ReadOnly App As Application
-        Private ReadOnly List As New List(Of Explorer)
 
         Friend Sub New(app As Application)
             Me.App = app
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Object) As Explorer
-            Get
-                Return List(CInt(index) - 1)
-            End Get
-        End Property
-
         Public Function Add(folder As Object, Optional displayMode As Object = Nothing) As Explorer
             Dim e As New Explorer(App) With {.CurrentFolder = folder}
             List.Add(e)
             Return e
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
         End Function
     End Class
 
@@ -752,17 +713,10 @@ Namespace Microsoft.Office.Interop.Outlook
     End Class
 
     Public Class Selection
-        Implements IEnumerable
-        Friend ReadOnly List As New List(Of Object)
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
+        Inherits OutlookList(Of Object)
 
         ''' <summary>1-based; Nothing past the end.</summary>
-        Default Public ReadOnly Property Item(index As Object) As Object
+        Default Public Overrides ReadOnly Property Item(index As Object) As Object
             Get
                 Dim i = CInt(index)
                 Return If(i >= 1 AndAlso i <= List.Count, List(i - 1), Nothing)
@@ -774,10 +728,6 @@ Namespace Microsoft.Office.Interop.Outlook
             List.Clear()
             List.AddRange(items)
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
-        End Function
     End Class
 
     Public Class Inspectors

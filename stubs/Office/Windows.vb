@@ -122,6 +122,7 @@ Namespace Microsoft.Office.Interop.Outlook
             Controls.Add(grid)
             Controls.Add(buttons)
             AddHandler Activated, Sub() If item.App IsNot Nothing Then item.App.ActiveInspector = item.GetInspector()
+            AddHandler FormClosed, Sub() If item.App IsNot Nothing Then item.App.ActiveInspector = Nothing
         End Sub
     End Class
 End Namespace

@@ -7,11 +7,12 @@ dotnet build stubs/Stubs.slnx -nologo -v q
 dotnet build tests/FenveDex.Tests.vbproj -nologo -v q
 runner="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472)/xunit.console.exe"
 export MONO_IOMAP=all XDG_CONFIG_HOME="$(mktemp -d)"
+log="$(mktemp)"
 set +e
-timeout 1200 xvfb-run -a -s "-screen 0 1400x900x24" mono "$runner" tests/bin/FenveDex.Tests.dll -parallel none -noshadow "$@" | tee /tmp/fenvedex-tests.log
+timeout 1200 xvfb-run -a -s "-screen 0 1400x900x24" mono "$runner" tests/bin/FenveDex.Tests.dll -parallel none -noshadow "$@" | tee "$log"
 status=${PIPESTATUS[0]}
 set -e
-summary=$(grep -E "Total: [0-9]+" /tmp/fenvedex-tests.log | tail -1)
+summary=$(grep -E "Total: [0-9]+" "$log" | tail -1)
 total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$summary")
 failed=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$summary")
 errors=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$summary")

@@ -5,7 +5,7 @@
 '   beside the program: a new key of [CALLS] whose value starts with "NUMBER;", and
 '   [Settings] callsLastKey set to that key. [Account1] is written by the add-in's options.
 Module MicroSip
-    Private ReadOnly Here As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly Here As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location.Replace("\"c, "/"c))
     Private ReadOnly PidFile As String = Path.Combine(Here, "microsip.pid")
 
     Sub Main(args As String())
@@ -28,7 +28,7 @@ Module MicroSip
                 File.Copy(Process.GetCurrentProcess().MainModule.FileName, runtime)
                 Process.Start("chmod", "+x """ & runtime & """").WaitForExit()
             End If
-            Process.Start(New ProcessStartInfo(runtime, """" & Reflection.Assembly.GetExecutingAssembly().Location & """") With {.UseShellExecute = False})
+            Process.Start(New ProcessStartInfo(runtime, """" & Reflection.Assembly.GetExecutingAssembly().Location.Replace("\"c, "/"c) & """") With {.UseShellExecute = False})
         ElseIf args.Length = 0 Then
             File.WriteAllText(PidFile, Process.GetCurrentProcess().Id.ToString())
             Console.WriteLine("microsip: en service")

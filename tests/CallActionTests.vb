@@ -38,10 +38,6 @@ Public Class CallActionTests
         Box.AddContact("Jean Dupont", "jean@acme.fr", "Acme", "01 02 03 04 05", "06 11 22 33 44")
     End Sub
 
-    Private Function Shown(Of T)() As T
-        Return System.Windows.Forms.Application.OpenForms.OfType(Of ItemWindow).Select(Function(w) w.Item).OfType(Of T).Single()
-    End Function
-
     <Fact>
     Public Sub LoadListsTheActionsAndHelpdeskTypesAndSaysWhenTypesAreMissing()
         Setup()
@@ -116,14 +112,14 @@ Public Class CallActionTests
         form = OpenFor("Jean Dupont")
         form.GetType().GetField("mNumTel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, "0611223344")
         form.ToolStripButtonAddRdv.PerformClick()
-        Dim rdv = Shown(Of AppointmentItem)()
+        Dim rdv = Box.Shown(Of AppointmentItem)()
         Assert.Contains("Numéro  0611223344", rdv.Body)
         Assert.Contains("Email : jean@acme.fr", rdv.Body)
         Assert.Equal(60, CInt((rdv.End - rdv.Start).TotalMinutes))
         form = OpenFor("Jean Dupont")
         form.ComboBoxCallActions.SelectedItem = "1-A Rappeler"
         form.ToolStripButtonAddTAsk.PerformClick()
-        Assert.Contains("Action 1-A Rappeler", Shown(Of TaskItem)().Body)
+        Assert.Contains("Action 1-A Rappeler", Box.Shown(Of TaskItem)().Body)
         Assert.Equal("Tasks", Utils.getOutlook().ActiveExplorer().CurrentFolder.Name)
     End Sub
 

@@ -16,10 +16,6 @@ Public Class NotesTests
         Notes.RichTextBox1.Text = "Appel client urgent"
     End Sub
 
-    Private Function Shown(Of T)() As T
-        Return System.Windows.Forms.Application.OpenForms.OfType(Of ItemWindow).Select(Function(w) w.Item).OfType(Of T).Single()
-    End Function
-
     <Fact>
     Public Sub ANewNoteIsSavedAsRtfWithItsEntriesAndTheWindowCloses()
         Notes.RichTextBox1.Select(6, 6)
@@ -72,14 +68,14 @@ Public Class NotesTests
     <Fact>
     Public Sub AppointmentMailAndTaskAreDraftedFromTheNote()
         Notes.ToolStripButtonAddRdv.PerformClick()
-        Dim rdv = Shown(Of AppointmentItem)()
+        Dim rdv = Box.Shown(Of AppointmentItem)()
         Assert.Equal({"Appel", "Appel client urgent"}, {rdv.Subject, rdv.Body})
         Assert.Equal(60, CInt((rdv.End - rdv.Start).TotalMinutes))
         Assert.True(Math.Abs((rdv.Start - Now).TotalMinutes) < 1)
         Notes.ToolStripButtonSendMail.PerformClick()
-        Assert.Equal({"jean@acme.fr", "Appel"}, {Shown(Of MailItem)().To, Shown(Of MailItem)().Subject})
+        Assert.Equal({"jean@acme.fr", "Appel"}, {Box.Shown(Of MailItem)().To, Box.Shown(Of MailItem)().Subject})
         Notes.ToolStripButtonAddTAsk.PerformClick()
-        Assert.Equal("Appel client urgent", Shown(Of TaskItem)().Body)
+        Assert.Equal("Appel client urgent", Box.Shown(Of TaskItem)().Body)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -142,7 +142,7 @@ Public Class PaneTests
             pane.ButtonPick.PerformClick()
             Assert.Equal({"Pas de contact trouvé avec cet email : paul@globex.fr" & vbNewLine & "Le créer ?"}, answers.Messages)
         End Using
-        Assert.Equal("paul@globex.fr", DirectCast(System.Windows.Forms.Application.OpenForms.OfType(Of ItemWindow).Single().Item, ContactItem).Email1Address)
+        Assert.Equal("paul@globex.fr", Box.Shown(Of ContactItem)().Email1Address)
     End Sub
 
     <Fact>
@@ -152,7 +152,7 @@ Public Class PaneTests
         Dim pane = Box.ShowPanel()
         pane.ToolStripButtonEditContact.PerformClick()
         Assert.True(File.Exists(Box.Folder("notes") & "jean@acme.fr.jpg"))
-        Assert.Equal("Jean Dupont", DirectCast(System.Windows.Forms.Application.OpenForms.OfType(Of ItemWindow).Single().Item, ContactItem).FullName)
+        Assert.Equal("Jean Dupont", Box.Shown(Of ContactItem)().FullName)
         pane.TextBoxContactMail.Text = "inconnu@nulle.part"
         Using answers As New Dialogs(MsgBoxResult.No)
             pane.ToolStripButtonEditContact.PerformClick()
@@ -169,7 +169,7 @@ Public Class PaneTests
         Box.AddMail("Devis", "paul@globex.fr", "", "devis.pdf")
         host.Window.SelectItems(0)
         pane.ToolStripButtonCreerContact.PerformClick()
-        Assert.Equal("paul@globex.fr", DirectCast(System.Windows.Forms.Application.OpenForms.OfType(Of ItemWindow).Single().Item, ContactItem).Email1Address)
+        Assert.Equal("paul@globex.fr", Box.Shown(Of ContactItem)().Email1Address)
         pane.ToolStripButtonExportPdf.PerformClick()
         Assert.True(File.Exists(Box.Folder("societes/Acme") & "devis.pdf"))
         Box.AddMail("Relance", "jean@acme.fr")

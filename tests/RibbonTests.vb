@@ -83,7 +83,7 @@ Public Class RibbonTests
         Box.AddMail("Bonjour", "paul@globex.fr")
         Host.Window.SelectItems(0)
         Ribbon.ButtonNewContact.PerformClick()
-        Dim shown As ContactItem = System.Windows.Forms.Application.OpenForms.OfType(Of ItemWindow).Single().Item
+        Dim shown = Box.Shown(Of ContactItem)()
         Assert.Equal("paul@globex.fr", shown.Email1Address)
         Assert.Equal("globex.fr", shown.Companies)
     End Sub
@@ -155,7 +155,7 @@ Public Class RibbonTests
         Host.Window.SelectItems(0)
         Ribbon.ComboBoxModeleMsg1.ChooseText("Devis")
         Ribbon.ButtonModeleMail.PerformClick()
-        Dim shown As MailItem = System.Windows.Forms.Application.OpenForms.OfType(Of ItemWindow).Single().Item
+        Dim shown = Box.Shown(Of MailItem)()
         Assert.Equal({"paul@globex.fr", "Votre devis", "Veuillez trouver notre devis."}, {shown.To, shown.Subject, shown.Body})
     End Sub
 

@@ -45,6 +45,11 @@ Public Class Sandbox
         Return If(File.Exists(log), File.ReadAllLines(log), {})
     End Function
 
+    ''' <summary>The item of the one item window of that kind that Display opened.</summary>
+    Public Function Shown(Of T)() As T
+        Return Application.OpenForms.OfType(Of Microsoft.Office.Interop.Outlook.ItemWindow).Select(Function(w) w.Item).OfType(Of T).Single()
+    End Function
+
     ''' <summary>Starts the add-in in the host as a later start does: no first-run questions.</summary>
     Public Function StartHost() As OutlookHost
         SetOption("FIRST_SHELL", Now)

@@ -27,15 +27,15 @@ Public Class FormSms
         pFile = Get_Path_LOGTEL() & "sms_" & GetDateInfo() & ".ini"
         If CheckBoxSmsMultiples.Checked Then
 
-            pChaine = Replace(TextBoxMultiplesNum.Text, vbCrLf, "")
-            ' One more than the number of CrLf pairs, so a trailing newline counts an extra empty
-            ' line. Example: "0601\r\n0602" has length 10, and 8 without CrLf, giving (10-8)\2+1 =
-            ' 2.
-            nbSms = (Len(TextBoxMultiplesNum.Text) - Len(pChaine)) \ Len(vbCrLf) + 1
+            pChaine = Replace(TextBoxMultiplesNum.Text, Environment.NewLine, "")
+            ' One more than the number of line breaks (CrLf on Windows, Lf under Mono), so a trailing
+            ' newline counts an extra empty line. Example: "0601\r\n0602" has length 10, and 8
+            ' without CrLf, giving (10-8)\2+1 = 2.
+            nbSms = (Len(TextBoxMultiplesNum.Text) - Len(pChaine)) \ Len(Environment.NewLine) + 1
             If MsgBox("Vous allez envoyer " & nbSms & " sms, OK ?", vbYesNo + vbQuestion) = vbNo Then
                 Exit Sub
             End If
-            pTableau = Split(TextBoxMultiplesNum.Text, vbCrLf)
+            pTableau = Split(TextBoxMultiplesNum.Text, Environment.NewLine)
             For i = 0 To UBound(pTableau)
                 ' Must come before the send, because SendSmsProsoluce reads the number from
                 ' TextBoxNumTel rather than from its argument.

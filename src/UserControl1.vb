@@ -129,7 +129,7 @@ Public Class UserControl1
             End If
             If IsFileExist(ContactsFile) Then
                 On Error Resume Next
-                PictureBoxAvatar.Load(ContactsFile)
+                PictureBoxAvatar.Load(Replace(ContactsFile, "\", "/"))
                 If Err.Number <> 0 Then
                     Err.Clear()
                 End If
@@ -245,7 +245,7 @@ Public Class UserControl1
                     If myAttachment.FileName = "ContactPicture.jpg" Then
                         On Error Resume Next
                         myAttachment.SaveAsFile(Get_Path_Notes() & TextBoxContactMail.Text & ".jpg")
-                        PictureBoxAvatar.Load(Get_Path_Notes() & TextBoxContactMail.Text & ".jpg")
+                        PictureBoxAvatar.Load(Replace(Get_Path_Notes() & TextBoxContactMail.Text & ".jpg", "\", "/"))
                         On Error GoTo 0
                     End If
                 Next
@@ -353,7 +353,7 @@ Public Class UserControl1
             For MyI = 0 To myPictList.Count - 1
                 ' Each png in the LOGTEL folder is added to ImageListLogJournal under its file
                 ' name without extension, after the two designer images.
-                ImageListLogJournal.Images.Add(InfosNomFichier(myPictList.Item(MyI), TypeInfoFichier.InfoFichier_Nom), Image.FromFile(myPictList.Item(MyI)))
+                ImageListLogJournal.Images.Add(InfosNomFichier(myPictList.Item(MyI), TypeInfoFichier.InfoFichier_Nom), Image.FromFile(Replace(myPictList.Item(MyI), "\", "/")))
             Next MyI
         End If
 
@@ -1054,7 +1054,7 @@ Public Class UserControl1
                 ' Without a prompt the answer is Yes. Only Yes saves, and Cancel skips the rest of
                 ' this email's attachments.
                 Dim ASKSAVE As MsgBoxResult = MsgBoxResult.Yes
-                If Get_NoConfirmOnSave() Then
+                If Not Get_NoConfirmOnSave() Then
                     ASKSAVE = MsgBox("Enregistrer tous les fichiers dans " & VerifRepertoire(Currentfolder, True), MsgBoxStyle.OkCancel + vbAbortRetryIgnore + MsgBoxStyle.Question)
                 End If
                 For j As Integer = 1 To myAttachement.Attachments.Count
@@ -1074,7 +1074,7 @@ Public Class UserControl1
                 If myCountAttachementSuccess > 0 Then
                     RefreshMe()
                     Dim ASKCLASSEMENT As MsgBoxResult = MsgBoxResult.Yes
-                    If Get_NoConfirmOnSave() Then
+                    If Not Get_NoConfirmOnSave() Then
                         ASKCLASSEMENT = MsgBox(myCountAttachementSuccess & " Fichier(s)s sauvegardé(s)." & vbNewLine & "Trier l'email ?", MsgBoxStyle.OkCancel + vbAbortRetryIgnore + MsgBoxStyle.Question)
                     End If
                     ' Yes files the email with ClasserEmail, and Cancel stops processing the

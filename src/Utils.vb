@@ -1927,7 +1927,7 @@ ContinueForEach:
     End Function
 
     Public Function Get_Path_LOGTEL() As String
-        Get_Path_LOGTEL = ReadIniFile(GetIniFile, "OPTIONS", "TextBoxTelLog", DirExe() & "\tel")
+        Get_Path_LOGTEL = ReadIniFile(GetIniFile, "OPTIONS", "TextBoxTelLog", DirExe() & "tel\")
     End Function
 
     Public Function Get_iniDatabase() As String
@@ -2348,7 +2348,7 @@ ContinueForEach:
 
             If Utils.PstFolderContact Is Nothing And ContactFolderMessageShown = False Then
                 ContactFolderMessageShown = True
-                MsgBox("Impossible de charger le répertoire des contacts !" & vbCrLf & Utils.Get_Path_PST_CRM, vbCritical + MsgBoxStyle.SystemModal)
+                MsgBox("Impossible de charger le répertoire des contacts !" & vbCrLf & Utils.Get_Path_PST_Contacts, vbCritical + MsgBoxStyle.SystemModal)
 
                 Dim myFormOptions3 As FormMain = New FormMain
                 myFormOptions3.ShowDialog()

@@ -36,10 +36,10 @@ Public Class PaneTests
     End Sub
 
     Private Function Jean() As ContactItem
-        Box.SetOption("TextBoxPathSociete", Box.Folder("societes"))
-        Box.SetOption("TextBoxAvatarPath", Box.Folder("avatars"))
-        Box.SetOption("TextBoxPathNotes", Box.Folder("notes"))
-        Box.SetOption("TextBoxPathSms", Box.Folder("sms"))
+        Box.SetFolderOption("TextBoxPathSociete", "societes")
+        Box.SetFolderOption("TextBoxAvatarPath", "avatars")
+        Box.SetFolderOption("TextBoxPathNotes", "notes")
+        Box.SetFolderOption("TextBoxPathSms", "sms")
         Dim c = Box.AddContact("Jean Dupont", "jean@acme.fr", "Acme", "01 02 03 04 05", "06 11 22 33 44")
         c.Body = "Client depuis 2019."
         c.Save()
@@ -59,8 +59,8 @@ Public Class PaneTests
 
     <Fact>
     Public Sub TheFirstLoadWritesTheActivationFileAndSetsUpThePane()
-        Box.SetOption("TextBoxPathNotes", Box.Folder("notes"))
-        Box.SetOption("TextBoxTelLog", Box.Folder("tel"))
+        Box.SetFolderOption("TextBoxPathNotes", "notes")
+        Box.SetFolderOption("TextBoxTelLog", "tel")
         Box.SetOption("CheckBoxDarkMode", "True")
         Utils.PrintIniFile(Utils.GetIniFile(), "INTERFACE", "PANEL_WIDTH", "420")
         Using image As New Drawing.Bitmap(16, 16)
@@ -150,8 +150,10 @@ Public Class PaneTests
         Dim c = Jean()
         Picture("mailbox/Contacts/" & c.EntryID & ".files", "ContactPicture.jpg")
         Dim pane = Box.ShowPanel()
+        pane.PictureBoxAvatar.Image = Nothing
         pane.ToolStripButtonEditContact.PerformClick()
         Assert.True(File.Exists(Box.Folder("notes") & "jean@acme.fr.jpg"))
+        Assert.NotNull(pane.PictureBoxAvatar.Image)
         Assert.Equal("Jean Dupont", Box.Shown(Of ContactItem)().FullName)
         pane.TextBoxContactMail.Text = "inconnu@nulle.part"
         Using answers As New Dialogs(MsgBoxResult.No)
@@ -170,7 +172,11 @@ Public Class PaneTests
         host.Window.SelectItems(0)
         pane.ToolStripButtonCreerContact.PerformClick()
         Assert.Equal("paul@globex.fr", Box.Shown(Of ContactItem)().Email1Address)
-        pane.ToolStripButtonExportPdf.PerformClick()
+        Box.SetOption("CheckBoxNoconfirm", "True")
+        Using answers As New Dialogs()
+            pane.ToolStripButtonExportPdf.PerformClick()
+            Assert.Empty(answers.Messages)
+        End Using
         Assert.True(File.Exists(Box.Folder("societes/Acme") & "devis.pdf"))
         Box.AddMail("Relance", "jean@acme.fr")
         host.Window.SelectItems(0)
@@ -246,7 +252,7 @@ Public Class PaneTests
         Directory.Delete(Box.Folder("societes/Acme"))
         pane.ButtonPathSociete.PerformClick()
         Assert.True(Directory.Exists(Box.Folder("societes") & "Acme"))
-        Assert.Equal({Box.Folder("societes") & "Acme"}, Box.Opened())
+        Assert.Equal({Box.Folder("societes").TrimEnd("/"c) & "\Acme"}, Box.Opened())
     End Sub
 
     <Fact>

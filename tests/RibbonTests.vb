@@ -21,9 +21,11 @@ Public Class RibbonTests
         Folder("Inbox").Folders.Add("CRM")
         Box.AddMail("Devis", "paul@globex.fr", "", "devis.pdf")
         Host.Window.SelectItems(0)
-        ThisAddIn.CustomPanel.Currentfolder = Box.Folder("societes/Globex")
-        Using New Dialogs()
+        Dim globex = Box.Folder("societes").TrimEnd("/"c) & "\Globex\"
+        ThisAddIn.CustomPanel.Currentfolder = globex
+        Using answers As New Dialogs(MsgBoxResult.Yes)
             Ribbon.ButtonExportPj.PerformClick()
+            Assert.Equal({"Enregistrer tous les fichiers dans " & globex, "1 Fichier(s)s sauvegardé(s)." & vbNewLine & "Trier l'email ?"}, answers.Messages)
         End Using
         Assert.Equal("contenu de devis.pdf", File.ReadAllText(Box.Folder("societes/Globex") & "devis.pdf"))
     End Sub

@@ -132,6 +132,11 @@ Public Class Sandbox
         Utils.PrintIniFile(Utils.GetIniFile(), "OPTIONS", key, value)
     End Sub
 
+    ''' <summary>Points a folder option at a folder of the sandbox as the options dialog writes it: "<base>/tel\".</summary>
+    Public Sub SetFolderOption(key As String, name As String)
+        SetOption(key, Folder(name).TrimEnd("/"c) & "\")
+    End Sub
+
     Public Function AddContact(fullName As String, email As String, company As String, phone As String, Optional mobile As String = "") As Outlook.ContactItem
         Dim c As Outlook.ContactItem = Outlook.Session.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderContacts).Items.Add()
         c.FullName = fullName

@@ -79,7 +79,7 @@ Public Class SoftphoneTests
         Dim day = Box.Folder("tel/" & Now.Year) & Utils.GetDateInfo_YMD() & ".ini"
         Assert.Equal("1", Utils.ReadIniFile(day, "NBRE", "NBRE", ""))
         Assert.Equal("0611223344", Utils.ReadIniFile(day, "APPELS_TEL", "1", ""))
-        Assert.Equal("Jean Dupont", Utils.ReadIniFile(day, "APPELS_NAME", "1", ""))
+        Assert.Equal("Acme", Utils.ReadIniFile(day, "APPELS_NAME", "1", ""))
         Assert.StartsWith(Now.ToString("dd/MM/yyyy"), Utils.ReadIniFile(day, "APPELS_HEURE", "1", ""))
 
         ' database.ini comes before the contact cache.
@@ -127,7 +127,7 @@ Public Class SoftphoneTests
     End Sub
 
     <Fact>
-    Public Sub AMissingCrmFolderIsReportedOnceWithTheOptions()
+    Public Sub AMissingCrmOrContactsFolderIsReportedOnceWithTheOptions()
         Dim host = Box.StartHost()
         Dim addIn = Me.AddIn(host)
         File.WriteAllText(Sip & "microsip.ini", "[Settings]" & vbLf)
@@ -141,6 +141,14 @@ Public Class SoftphoneTests
             Assert.Equal({"Impossible de charger le répertoire du CRM !" & vbCrLf & "\\mailbox\Inbox\CRM", "[FormMain]"}, answers.Messages)
         End Using
         Assert.Equal("\\mailbox\Contacts", Utils.PstFolderContact.FolderPath)
+
+        Box.SetOption("TextBoxPathPstContacts", "\\mailbox\Carnet")
+        Utils.PstFolderContact = Nothing
+        Using answers As New Dialogs()
+            answers.Close.Add("FormMain")
+            addIn.TimerDeamon()
+            Assert.Equal({"Impossible de charger le répertoire des contacts !" & vbCrLf & "\\mailbox\Carnet", "[FormMain]"}, answers.Messages)
+        End Using
     End Sub
 
     <Fact>

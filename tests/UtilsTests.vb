@@ -35,6 +35,7 @@ Public Class UtilsTests
     <Fact>
     Public Sub DefaultFoldersSitBesideTheAddIn()
         Assert.Equal(Utils.DirExe() & "pj\", Utils.Get_Path_PJ())
+        Assert.Equal(Utils.DirExe() & "tel\database.ini", Utils.Get_iniDatabase())
         Assert.True(Utils.DirExe().EndsWith("\"))
     End Sub
 

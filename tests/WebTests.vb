@@ -70,7 +70,7 @@ Public Class WebTests
     Public Sub SeveralNumbersAreSentOneByOneAndTheResultsOpened()
         Dim form = OpenSms()
         form.CheckBoxSmsMultiples.Checked = True
-        form.TextBoxMultiplesNum.Text = "06 12 34 56 78" & vbCrLf & "12"
+        form.TextBoxMultiplesNum.Lines = {"06 12 34 56 78", "12"}
         form.TextBoxSms.Text = "Promo"
         Using answers As New Dialogs(MsgBoxResult.Yes)
             form.ButtonSend.PerformClick()

@@ -128,6 +128,13 @@ Public Class OutlookHost
             For Each sub_ In menu.Items.OfType(Of RibbonButton)
                 Dim entry = strip.Items.Add(sub_.Label)
                 AddHandler entry.Click, Sub() sub_.PerformClick()
+                Dim syncEntry = Sub()
+                                    entry.Text = sub_.Label
+                                    entry.Enabled = sub_.Enabled
+                                    entry.Available = sub_.Visible
+                                End Sub
+                AddHandler sub_.Changed, Sub() syncEntry()
+                syncEntry()
             Next
             AddHandler b.Click, Sub() strip.Show(b, 0, b.Height)
             c = b

@@ -78,6 +78,12 @@ Namespace Microsoft.Office.Interop.Outlook
         ''' <summary>The inspector of the item window that has the focus, if any.</summary>
         Public Property ActiveInspector As Inspector
         Public ReadOnly Property CommandBars As Object = Nothing
+        ''' <summary>An item or a folder was added, moved or deleted.</summary>
+        Public Event MailboxChanged As EventHandler
+
+        Friend Sub OnMailboxChanged()
+            RaiseEvent MailboxChanged(Me, EventArgs.Empty)
+        End Sub
 
         ''' <summary>Opens (and creates if new) the mailbox in this directory.</summary>
         Public Sub New(mailbox As String)
@@ -289,6 +295,7 @@ Namespace Microsoft.Office.Interop.Outlook
             Dim d = Path.Combine(Owner.Dir, name)
             If Directory.Exists(d) Then Throw New COMException("Le dossier """ & name & """ existe déjà.")
             Directory.CreateDirectory(d)
+            App.OnMailboxChanged()
             Return New Folder(App, d, Owner)
         End Function
     End Class
@@ -431,6 +438,7 @@ Namespace Microsoft.Office.Interop.Outlook
                 File = Path.Combine(ParentFolder.Dir, Now.ToString("yyyyMMddHHmmssfffffff") & "-" & Threading.Interlocked.Increment(Saved).ToString("D6") & ".item")
             End If
             IO.File.WriteAllText(File, ToText())
+            App.OnMailboxChanged()
         End Sub
 
         Protected Overridable ReadOnly Property DefaultFolder As OlDefaultFolders
@@ -459,6 +467,7 @@ Namespace Microsoft.Office.Interop.Outlook
             If Directory.Exists(att) Then Directory.Move(att, IO.Path.ChangeExtension(target, ".files"))
             File = target
             ParentFolder = destination
+            App.OnMailboxChanged()
             Return Me
         End Function
 
@@ -466,6 +475,7 @@ Namespace Microsoft.Office.Interop.Outlook
             Dim att = IO.Path.ChangeExtension(File, ".files")
             If Directory.Exists(att) Then Directory.Delete(att, True)
             IO.File.Delete(File)
+            App.OnMailboxChanged()
         End Sub
 
         Friend Shared Sub CopyAttachments(source As String, target As String)

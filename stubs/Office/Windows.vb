@@ -5,7 +5,7 @@ Namespace Microsoft.Office.Interop.Outlook
     Friend Module FolderTree
         Sub Fill(nodes As TreeNodeCollection, folders As Folders)
             For Each f As Folder In folders
-                Dim n = nodes.Add(f.Name)
+                Dim n = nodes.Add(f.FolderPath, f.Name)
                 n.Tag = f
                 Fill(n.Nodes, f.Folders)
             Next
@@ -22,6 +22,7 @@ Namespace Microsoft.Office.Interop.Outlook
         Public ReadOnly RibbonArea As New Panel With {.Dock = DockStyle.Top, .Height = 0}
         Public ReadOnly PaneArea As New Panel With {.Dock = DockStyle.Right, .Width = 0}
         Private ReadOnly Shown_ As New List(Of Object)
+        Private Stale As Boolean
 
         Public Sub New(explorer As Explorer)
             Me.Explorer = explorer
@@ -40,13 +41,38 @@ Namespace Microsoft.Office.Interop.Outlook
             Controls.Add(RibbonArea)
             FolderTree.Fill(Folders.Nodes, explorer.App.Session.Folders)
             Folders.ExpandAll()
-            AddHandler Folders.AfterSelect, Sub() Explorer.CurrentFolder = Folders.SelectedNode.Tag
+            AddHandler Folders.AfterSelect, AddressOf FolderChosen
             AddHandler ItemList.SelectedIndexChanged, AddressOf SelectionChanged
             AddHandler ItemList.DoubleClick, Sub() If ItemList.SelectedIndices.Count = 1 Then Shown_(ItemList.SelectedIndices(0)).Display()
             AddHandler ReadingPane.MouseUp, Sub() explorer.SelectedText = ReadingPane.SelectedText
             AddHandler ReadingPane.KeyUp, Sub() explorer.SelectedText = ReadingPane.SelectedText
             AddHandler explorer.Changed, Sub() ShowItems()
             AddHandler Activated, Sub() explorer.App.ActiveInspector = Nothing
+            AddHandler explorer.App.MailboxChanged, AddressOf MailboxChanged
+            AddHandler FormClosed, Sub() RemoveHandler explorer.App.MailboxChanged, AddressOf MailboxChanged
+            ShowItems()
+        End Sub
+
+        Private Sub FolderChosen(sender As Object, e As TreeViewEventArgs)
+            Explorer.CurrentFolder = Folders.SelectedNode.Tag
+        End Sub
+
+        ''' <summary>A change of the mailbox: shown once the add-in's command is over.</summary>
+        Private Sub MailboxChanged(sender As Object, e As EventArgs)
+            If Stale OrElse Not IsHandleCreated Then Exit Sub
+            Stale = True
+            BeginInvoke(New MethodInvoker(AddressOf ShowMailbox))
+        End Sub
+
+        ''' <summary>Shows the mailbox as it is now: the folders, the current one selected, then its items.</summary>
+        Private Sub ShowMailbox()
+            Stale = False
+            RemoveHandler Folders.AfterSelect, AddressOf FolderChosen
+            Folders.Nodes.Clear()
+            FolderTree.Fill(Folders.Nodes, Explorer.App.Session.Folders)
+            Folders.ExpandAll()
+            If Explorer.CurrentFolder IsNot Nothing Then Folders.SelectedNode = Folders.Nodes.Find(Explorer.CurrentFolder.FolderPath, True).FirstOrDefault()
+            AddHandler Folders.AfterSelect, AddressOf FolderChosen
             ShowItems()
         End Sub
 

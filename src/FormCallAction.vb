@@ -78,6 +78,7 @@ Public Class FormCallAction
       ContactSelect = GetContactObjectByName(NomContact)
       If ContactSelect Is Nothing Then
          Call KeyExist(collContactsNameByPhone, mNumTel, NomContact)
+         NomContact = Split(NomContact, "#")(0)
          ContactSelect = GetContactObjectByName(NomContact)
       End If
       If Not ContactSelect Is Nothing Then
@@ -129,8 +130,8 @@ Public Class FormCallAction
    Private Sub SaveAndClose()
       If Not ContactSelect Is Nothing Then
 
-         ' A failing property aborts the remaining assignments, and the window still closes. The
-         ' email box is not written back.
+         ' A failing property aborts the remaining assignments: the error is shown and the window
+         ' stays open with the edits. The email box is not written back.
          Try
             ContactSelect.FullName = TextBoxContactNomComplet.Text
             ContactSelect.CompanyName = TextBoxContactSociete.Text
@@ -140,6 +141,8 @@ Public Class FormCallAction
             ContactSelect.Save()
 
          Catch ex As System.Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
          End Try
 
       End If
@@ -226,7 +229,7 @@ Public Class FormCallAction
       Dim NumTel As String = FormatTelNumber(mNumTel)
       sBody = "Bonjour,<br><br>Vous avez un appel à traiter.<br><br><table border=1><tr><td>Date</td><td>" & mDateAppel & "</td></tr>"
       ' The link uses the raw number, while the visible text uses the formatted one.
-      sBody = sBody & "<tr><td>Numéro</td><td><a href='callto:" & mNumTel & "'>" & NumTel & "</td></tr>"
+      sBody = sBody & "<tr><td>Numéro</td><td><a href='callto:" & mNumTel & "'>" & NumTel & "</a></td></tr>"
       sBody = sBody & "<tr><td>Action</td><td>" & ComboBoxCallActions.Text & "</td></tr>"
 
       Dim sValue As String = ""

@@ -183,19 +183,23 @@ Public Class FormMain
                 TextBoxScan.Text = VerifRepertoire((aFolder & "scan\"), True) & "NAPS2.Portable.exe"
                 TextBoxFileActionJournalAppels.Text = VerifRepertoire((aFolder & "tel\"), True) & "actions_Tel.txt"
                 On Error Resume Next
-                Dim writer As New System.IO.StreamWriter(TextBoxFileActionJournalAppels.Text, True)
-                writer.WriteLine("1-A Rappeler")
-                writer.WriteLine("2-Commercial")
-                writer.WriteLine("3-Technique")
-                writer.WriteLine("4-Autre")
-                writer.WriteLine("5-Sortant")
-                writer.Close()
+                If Not IsFileExist(TextBoxFileActionJournalAppels.Text) Then
+                    Dim writer As New System.IO.StreamWriter(TextBoxFileActionJournalAppels.Text, True)
+                    writer.WriteLine("1-A Rappeler")
+                    writer.WriteLine("2-Commercial")
+                    writer.WriteLine("3-Technique")
+                    writer.WriteLine("4-Autre")
+                    writer.WriteLine("5-Sortant")
+                    writer.Close()
+                End If
 
                 TextBoxSmsModele.Text = VerifRepertoire((aFolder & "sms\"), True) & "actions_sms.txt"
-                Dim writer2 As New System.IO.StreamWriter(TextBoxSmsModele.Text, True)
-                writer2.WriteLine("Nous vous confirmons votre rdv du xxxxx .")
-                writer2.WriteLine("Merci pour votre commande, celle-ci a été expédiée.")
-                writer2.Close()
+                If Not IsFileExist(TextBoxSmsModele.Text) Then
+                    Dim writer2 As New System.IO.StreamWriter(TextBoxSmsModele.Text, True)
+                    writer2.WriteLine("Nous vous confirmons votre rdv du xxxxx .")
+                    writer2.WriteLine("Merci pour votre commande, celle-ci a été expédiée.")
+                    writer2.Close()
+                End If
 
                 If Err.Number <> 0 Then MsgBox("Erreur dans l'écriture des fichiers :" & Err.Description, MsgBoxStyle.Exclamation)
                 On Error GoTo 0
@@ -341,6 +345,7 @@ Public Class FormMain
         PrintIniFile(GetIniFile(), "OPTIONS", "TextBoxSmsModele", TextBoxSmsModele.Text)
 
         PrintIniFile(GetIniFile(), "OPTIONS", "CheckBoxPluginG", CheckBoxPluginG.Checked)
+        PrintIniFile(GetIniFile(), "OPTIONS", "CheckBoxPluginGNotif", CheckBoxPluginGNotif.Checked)
         PrintIniFile(GetIniFile(), "OPTIONS", "TextBoxPluginGPath", TextBoxPluginGPath.Text)
         PrintIniFile(GetIniFile(), "OPTIONS", "TextBoxNotifG", TextBoxNotifG.Text)
         PrintIniFile(GetIniFile(), "OPTIONS", "TextBoxScan", TextBoxScan.Text)

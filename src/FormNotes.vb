@@ -116,6 +116,8 @@ Public Class FormNotes
 
         Dim currentFont As System.Drawing.Font = RichTextBox1.SelectionFont
         Dim FontStyle As System.Drawing.FontStyle
+        ' A selection over several fonts has no SelectionFont.
+        If currentFont Is Nothing Then Exit Sub
 
         If RichTextBox1.SelectionFont.Bold Then
             ' Each branch changes only a flag it has just tested, so the arithmetic works like a
@@ -156,11 +158,12 @@ Public Class FormNotes
         RichTextBox1.SaveFile(myFileName, System.Windows.Forms.RichTextBoxStreamType.RichText)
         If Err.Number <> 0 Then
             MsgBox("Impossible d'enregistrer la note : " & myFileName & vbCrLf & Err.Description, MsgBoxStyle.Exclamation)
+            Exit Sub
         End If
         On Error GoTo 0
 
         ' These INI keys use the same DateName that names the RTF file, and EditNote looks them up
-        ' by that name. They are written even when SaveFile above has failed.
+        ' by that name. A failed SaveFile above keeps the window open with its text instead.
         PrintIniFile(Folder & "notes.ini", "NOTES_TITRES", DateName, TextBoxTitre.Text)
         PrintIniFile(Folder & "notes.ini", "NOTES_DATES", DateName, TextBoxDate.Text)
         PrintIniFile(Folder & "notes.ini", "NOTES_AUTEURS", DateName, TextBoxAuteur.Text)
@@ -179,6 +182,7 @@ Public Class FormNotes
     Private Sub ToolStripButtonItalic_Click(sender As Object, e As EventArgs) Handles ToolStripButtonItalic.Click
         Dim currentFont As System.Drawing.Font = RichTextBox1.SelectionFont
         Dim FontStyle As System.Drawing.FontStyle
+        If currentFont Is Nothing Then Exit Sub
 
         If RichTextBox1.SelectionFont.Italic Then
             FontStyle = currentFont.Style - System.Drawing.FontStyle.Italic
@@ -193,6 +197,7 @@ Public Class FormNotes
     Private Sub ToolStripButtonUnderline_Click(sender As Object, e As EventArgs) Handles ToolStripButtonUnderline.Click
         Dim currentFont As System.Drawing.Font = RichTextBox1.SelectionFont
         Dim FontStyle As System.Drawing.FontStyle
+        If currentFont Is Nothing Then Exit Sub
 
         If RichTextBox1.SelectionFont.Underline Then
             FontStyle = currentFont.Style - System.Drawing.FontStyle.Underline
@@ -230,9 +235,11 @@ Public Class FormNotes
     ''' Keeps the toolbar toggle states in step with the formatting at the caret.
     ''' </summary>
     Private Sub RichTextBox1_SelectionChanged(sender As Object, e As EventArgs) Handles RichTextBox1.SelectionChanged
-        ToolStripButtonBold.Checked = RichTextBox1.SelectionFont.Bold
-        ToolStripButtonUnderline.Checked = RichTextBox1.SelectionFont.Underline
-        ToolStripButtonItalic.Checked = RichTextBox1.SelectionFont.Italic
+        If RichTextBox1.SelectionFont IsNot Nothing Then
+            ToolStripButtonBold.Checked = RichTextBox1.SelectionFont.Bold
+            ToolStripButtonUnderline.Checked = RichTextBox1.SelectionFont.Underline
+            ToolStripButtonItalic.Checked = RichTextBox1.SelectionFont.Italic
+        End If
         ToolStripButtonLeft.Checked = IIf(RichTextBox1.SelectionAlignment = HorizontalAlignment.Left, True, False)
         ToolStripButtonCenter.Checked = IIf(RichTextBox1.SelectionAlignment = HorizontalAlignment.Center, True, False)
         ToolStripButtonRight.Checked = IIf(RichTextBox1.SelectionAlignment = HorizontalAlignment.Right, True, False)
@@ -275,6 +282,7 @@ Public Class FormNotes
                 Image = Drawing.Image.FromFile(PictureFileName)
                 Clipboard.SetImage(Image)
                 RichTextBox1.Paste()
+                Image.Dispose()
             Next
         End If
 

@@ -53,7 +53,7 @@ Public Class FormSms
             If pReponse = "" Then
                 MsgBox("Sms bien envoyé !", vbInformation)
             Else
-                MsgBox("Erreur : " & pReponse, vbCritical)
+                MsgBox(pReponse, vbCritical)
             End If
 
         End If
@@ -73,9 +73,9 @@ Public Class FormSms
         Dim pFich As System.IO.StreamWriter
 
         Text = "Envoi de Sms à" & NumTel & " " & mSociete
-        SmsText = Replace(SmsText, " ", "+")
-        ' With no number this returns Nothing, which compares equal to "" in the caller.
-        If TextBoxNumTel.Text = "" Then Exit Function
+        SmsText = System.Net.WebUtility.UrlEncode(SmsText)
+        ' With no number nothing is sent, and the caller is told so.
+        If TextBoxNumTel.Text = "" Then Return "Erreur : pas de numéro"
 
         Dim Num_tel As String = CleanPhoneNumber(TextBoxNumTel.Text)
         Dim UrlSMS As String = Get_SMS_URL() & "send_sms.php?user=" & Get_SMS_USER() & "&pass=" & Get_SMS_PASS() & "&sender=" & Get_SMS_NAME() & "&route=11&message=" & SmsText & "&code[]=33&number[]=" & Num_tel
@@ -84,10 +84,14 @@ Public Class FormSms
         ' sender parameter supplies.
         AddDebugMessage(Replace(UrlSMS, "&pass=" & Get_SMS_PASS() & "&", "&pass=****&"))
 
-        Url = New Uri(UrlSMS)
-        Dim result() As Byte = webClient.DownloadData(Url)
+        Try
+            Url = New Uri(UrlSMS)
+            Dim result() As Byte = webClient.DownloadData(Url)
 
-        reponse = System.Text.Encoding.ASCII.GetString(result)
+            reponse = System.Text.Encoding.ASCII.GetString(result)
+        Catch ex As Exception
+            Return "Erreur : " & ex.Message
+        End Try
 
         Dim message_reponse() As String
 

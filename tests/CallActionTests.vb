@@ -67,6 +67,11 @@ Public Class CallActionTests
         Assert.Equal({"Jean Dupont", "Acme", "01 02 03 04 05"}, {form.TextBoxContactNomComplet.Text, form.TextBoxContactSociete.Text, form.TextBoxContactPhone.Text})
         Assert.True(form.TextBoxContactSociete.Enabled)
         form.Close()
+        pane.TextBoxContactNomComplet.Text = "J. Dupont"
+        pane.ToolStripButton1.PerformClick()
+        form = System.Windows.Forms.Application.OpenForms.OfType(Of FormCallAction).Single()
+        Assert.Equal("Jean Dupont", form.TextBoxContactNomComplet.Text)
+        form.Close()
         pane.TextBoxContactMobile.Text = "09 99 99 99 99"
         pane.ToolStripButton1.PerformClick()
         form = System.Windows.Forms.Application.OpenForms.OfType(Of FormCallAction).Single()
@@ -104,7 +109,7 @@ Public Class CallActionTests
             form.ToolStripButtonSendMail.PerformClick()
         End Using
         Assert.Contains("<tr><td>Date</td><td>" & form.mDateAppel & "</td></tr>", mail.HTMLBody)
-        Assert.Contains("<a href='callto:06 11 22 33 44'>06 11 22 33 44</td>", mail.HTMLBody)
+        Assert.Contains("<a href='callto:06 11 22 33 44'>06 11 22 33 44</a></td>", mail.HTMLBody)
         Assert.Contains("<tr><td>Action</td><td>2-Commercial</td></tr>", mail.HTMLBody)
         Assert.False(form.Visible)
 

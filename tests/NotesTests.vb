@@ -37,8 +37,23 @@ Public Class NotesTests
     End Sub
 
     <Fact>
+    Public Sub ANoteThatCannotBeWrittenStaysOpenWithItsText()
+        File.WriteAllText(Box.Folder("notes") & "Acme", "")
+        Using answers As New Dialogs()
+            Notes.ToolStripButtonSave.PerformClick()
+            Assert.StartsWith("Impossible d'enregistrer la note : ", answers.Messages.Single())
+        End Using
+        Assert.True(Notes.Visible)
+        Assert.Equal("Appel client urgent", Notes.RichTextBox1.Text)
+    End Sub
+
+    <Fact>
     Public Sub TheToolbarFormatsTheSelection()
         Dim text = Notes.RichTextBox1
+        text.Select(6, 6)
+        Notes.ToolStripButtonBold.PerformClick()
+        text.Select(0, 12)
+        Notes.ToolStripButtonBold.PerformClick()
         text.Select(6, 6)
         Notes.ToolStripButtonItalic.PerformClick()
         Notes.ToolStripButtonUnderline.PerformClick()

@@ -27,12 +27,12 @@ Public Class WebTests
         Dim form = OpenSms()
         Assert.Equal("06 11 22 33 44", form.TextBoxNumTel.Text)
         form.TextBoxTitre.Text = "Rendez-vous"
-        form.TextBoxSms.Text = "Bonjour, à demain 9h"
+        form.TextBoxSms.Text = "Bonjour, à demain 9h & -10% #2 +1"
         Using answers As New Dialogs()
             form.ButtonSend.PerformClick()
             Assert.Equal({"Sms bien envoyé !"}, answers.Messages)
         End Using
-        Assert.Equal({"0611223344" & vbTab & "ValbeVex CRM" & vbTab & "Bonjour, à demain 9h"}, Outbox())
+        Assert.Equal({"0611223344" & vbTab & "ValbeVex CRM" & vbTab & "Bonjour, à demain 9h & -10% #2 +1"}, Outbox())
         Dim sms = Box.Folder("sms")
         Dim key = Utils.ReadIniFile(sms & "Acme/sms.ini", "SMS_STATE", "", "")
         Dim txt = Directory.GetFiles(sms & "Acme", "*.txt").Single()
@@ -60,7 +60,14 @@ Public Class WebTests
         form.TextBoxSms.Text = "Bonjour"
         Using answers As New Dialogs()
             form.ButtonSend.PerformClick()
-            Assert.Equal({"Erreur : Erreur : Identifiant ou mot de passe incorrect."}, answers.Messages)
+            Assert.Equal({"Erreur : Identifiant ou mot de passe incorrect."}, answers.Messages)
+        End Using
+        Box.SetOption("SMS_URL", "http://127.0.0.1:1/")
+        form = OpenSms()
+        form.TextBoxSms.Text = "Bonjour"
+        Using answers As New Dialogs()
+            form.ButtonSend.PerformClick()
+            Assert.StartsWith("Erreur : ", answers.Messages.Single())
         End Using
         Assert.Empty(Outbox())
         Assert.Equal("0", Utils.ReadIniFile(Box.Folder("sms") & "sms.ini", Utils.GetDateInfo_YM(), "NBRE", "0"))
@@ -70,16 +77,17 @@ Public Class WebTests
     Public Sub SeveralNumbersAreSentOneByOneAndTheResultsOpened()
         Dim form = OpenSms()
         form.CheckBoxSmsMultiples.Checked = True
-        form.TextBoxMultiplesNum.Lines = {"06 12 34 56 78", "12"}
+        form.TextBoxMultiplesNum.Lines = {"06 12 34 56 78", "", "12"}
         form.TextBoxSms.Text = "Promo"
         Using answers As New Dialogs(MsgBoxResult.Yes)
             form.ButtonSend.PerformClick()
-            Assert.Equal({"Vous allez envoyer 2 sms, OK ?"}, answers.Messages)
+            Assert.Equal({"Vous allez envoyer 3 sms, OK ?"}, answers.Messages)
         End Using
         Assert.Equal({"0612345678" & vbTab & "ValbeVex CRM" & vbTab & "Promo"}, Outbox())
         Dim results = Box.Opened().Single()
         Assert.Equal("06 12 34 56 78,OK", Utils.ReadIniFile(results, "RESULT", "0", ""))
-        Assert.Equal("12,Erreur : Numero invalide : 012", Utils.ReadIniFile(results, "RESULT", "1", ""))
+        Assert.Equal(",Erreur : pas de numéro", Utils.ReadIniFile(results, "RESULT", "1", ""))
+        Assert.Equal("12,Erreur : Numero invalide : 012", Utils.ReadIniFile(results, "RESULT", "2", ""))
     End Sub
 
     <Fact>
@@ -96,8 +104,9 @@ Public Class WebTests
         form.ButtonEitdParams.PerformClick()
         Assert.Equal({modeles}, Box.Opened())
         form.TextBoxNumTel.Text = ""
-        Using New Dialogs()
+        Using answers As New Dialogs()
             form.ButtonSend.PerformClick()
+            Assert.Equal({"Erreur : pas de numéro"}, answers.Messages)
         End Using
         Assert.Empty(Outbox())
     End Sub

@@ -244,6 +244,7 @@ Public Class Ribbon1
 
 
         Dim modelename As String = InputBox("Nom du modele (pas de catactères spéciaux svp)?")
+        If modelename = "" Then Exit Sub
         ' The folder value is concatenated with no separator, so it is expected to end with one.
         Dim FullNameModele As String = Get_PATH_ModelesMsg() & modelename & ".oft"
 

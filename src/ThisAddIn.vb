@@ -72,6 +72,7 @@ Public NotInheritable Class ThisAddIn
             Utils.PrintIniFile(Utils.GetIniFile, "OPTIONS", "FIRST_SHELL", Now)
             Dim f3 As New FormMain
             f3.ShowDialog()
+            f3.Dispose()
         End If
 
 

@@ -78,6 +78,7 @@ Public Class UserControl1
         If ContactSelect Is Nothing Then
             QuestionNeedSave = False
             TextBoxContactNomComplet.Text = ""
+            TextBoxContactMail.Text = ""
             TextBoxContactSociete.Text = ""
             TextBoxContactPhone.Text = ""
             TextBoxContactMobile.Text = ""
@@ -1051,6 +1052,7 @@ Public Class UserControl1
             On Error GoTo 0
             If myMailitemSelected.Class = OlObjectClass.olMail Then
                 myAttachement = myMailitemSelected
+                myCountAttachementSuccess = 0
                 ' Without a prompt the answer is Yes. Only Yes saves, and Cancel skips the rest of
                 ' this email's attachments.
                 Dim ASKSAVE As MsgBoxResult = MsgBoxResult.Yes
@@ -1064,7 +1066,7 @@ Public Class UserControl1
                         On Error Resume Next
 
                         myAttachement.Attachments(j).SaveAsFile(myFilenamePj)
-                        myCountAttachementSuccess = myCountAttachementSuccess + 1
+                        If Err.Number = 0 Then myCountAttachementSuccess = myCountAttachementSuccess + 1
                         If Err.Number Then
                             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
                         End If
@@ -1220,9 +1222,15 @@ Public Class UserControl1
     End Sub
 
     Private Sub RefreshMe()
+        ' Reloading the list selects its first contact: the shown contact and folder are put back.
+        Dim myContact As Outlook.ContactItem = ContactSelect
+        Dim myFolder As String = Currentfolder
         ComboBoxContacts.Items.Clear()
         LoadContactsPhoneNumber()
         Call LoadContacts()
+        ContactSelect = myContact
+        Call UpdateMe()
+        Currentfolder = myFolder
         LoadFiles()
 
     End Sub
@@ -1280,7 +1288,7 @@ Public Class UserControl1
 
     Private Sub ListViewFiles_MouseClick(sender As Object, e As MouseEventArgs) Handles ListViewFiles.MouseClick
         If e.Button = MouseButtons.Right Then
-            ContextMenuStrip1.Show()
+            ContextMenuStrip1.Show(Cursor.Position)
         End If
     End Sub
 End Class

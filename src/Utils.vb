@@ -702,6 +702,8 @@ Module Utils
         Dim fileNumberSource As Byte = FreeFile()
         FileOpen(fileNumberSource, src, OpenMode.Binary)
         Dim fileNumberDest As Byte = FreeFile()
+        ' Binary mode keeps an existing file's bytes: the old destination goes first.
+        System.IO.File.Delete(dst)
         FileOpen(fileNumberDest, dst, OpenMode.Binary)
 
         ' Loop over the bytes to be copied.
@@ -1204,7 +1206,7 @@ Module Utils
 
         Try
             mItemsp = PstFolderContact.Items
-            For Each MyContact As Outlook.ContactItem In mItemsp
+            For Each MyContact As Outlook.ContactItem In mItemsp.OfType(Of Outlook.ContactItem)()
                 mSociety = MyContact.CompanyName & ""
 
                 If mSociety <> "" Then
@@ -1223,6 +1225,7 @@ Module Utils
         Dim mItems As Outlook.Items
         Dim mContact As Outlook.ContactItem
 
+        If PstFolderContact Is Nothing Then Exit Function
         mItems = PstFolderContact.Items
         mContact = mItems.Find("[Email1Address] = '" & Replace(AnEmail, "'", "''") & "'")
 
@@ -1437,10 +1440,9 @@ ContactNotFound:
             MsgBox("Selectionnez le répertoire contenant vos contacts", vbInformation)
             PstFolderContact = objNS.PickFolder
             If PstFolderContact Is Nothing = False Then
-                PrintIniFile(Utils.GetIniFile, "FOLDERS", "CONTACTS", PstFolderContact.FolderPath)
-                If myEmail = "" Then
-                    Exit Function
-                End If
+                PrintIniFile(Utils.GetIniFile, "OPTIONS", "TextBoxPathPstContacts", PstFolderContact.FolderPath)
+            Else
+                Exit Function
             End If
         End If
 
@@ -2111,7 +2113,7 @@ ContinueForEach:
 
 
         For Each ctItem In collContactsPhone
-            Dim aLine As String = "<contact number=" & """" & Split(ctItem, "#")(1) & """" & "  name=" & """" & Split(ctItem, "#")(0) & """" & "  presence=""0"" directory=""0"">"
+            Dim aLine As String = "<contact number=" & """" & Split(ctItem, "#")(1) & """" & "  name=" & """" & System.Security.SecurityElement.Escape(Split(ctItem, "#")(0)) & """" & "  presence=""0"" directory=""0"">"
             myFrom2.WriteLine(aLine)
             myFrom2.WriteLine("</contact>")
         Next
@@ -2126,6 +2128,7 @@ ContinueForEach:
     End Function
 
     Public Function PrintContact4Nfon() As String
+        If collContactsPhone Is Nothing Then Exit Function
         Dim myIniFile As String = InfosNomFichier(Utils.Get_Sip_ExePath, TypeInfoFichier.InfoFichier_Chemin) & "contact.csv"
 
         Dim myFrom2 As StreamWriter
@@ -2570,6 +2573,7 @@ ContinueForEach:
         For i = 0 To aList.Count - 1
 
             On Error Resume Next
+            Contact = Nothing
 
             Dim ipls As New IO.StreamReader(aList(i))
             aLigne = ipls.ReadLine & ""
@@ -2622,6 +2626,8 @@ ContinueForEach:
             My.Computer.FileSystem.RenameFile(aList(i), InfosNomFichier(aList(i), TypeInfoFichier.InfoFichier_Nom) & ".OK")
 
             aISHeadingLine = False
+            ' A file with no contact line sends no notification.
+            If Contact Is Nothing Then Continue For
 
             Dim omail As Outlook.MailItem = getOutlook.CreateItem(OlItemType.olMailItem)
 

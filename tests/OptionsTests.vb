@@ -141,6 +141,7 @@ Public Class OptionsTests
         Dim head = String.Join(";", Enumerable.Range(0, 20).Select(Function(i) "c" & i))
         Dim line = "0;1;2;3;4;5;6;7;8;Jean;Dupont;11;12;jean@acme.fr;+33 6 12 34 56 78;15;1 rue Haute;rue Haute;Lyon;69001"
         File.WriteAllLines(folder & "leads.csv", {head, """" & line.Replace(";", """;""") & """"})
+        File.WriteAllLines(folder & "entete.csv", {head})
         Dim form = Open()
         form.TabChemins.SelectedTab = form.TabPage6
         Using answers As New Dialogs(MsgBoxResult.No)
@@ -152,8 +153,8 @@ Public Class OptionsTests
                      {c.CompanyName, c.FirstName, c.LastName, c.Email1Address, c.BusinessTelephoneNumber, c.HomeAddressCity, c.HomeAddressPostalCode})
         Assert.Contains("c13=jean@acme.fr", c.Body)
         Assert.Contains("c19=69001", c.Body)
-        Assert.Equal({"leads.OK"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)))
-        Dim mail As Microsoft.Office.Interop.Outlook.MailItem = Box.Outlook.Session.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderSentMail).Items(1)
+        Assert.Equal({"entete.OK", "leads.OK"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        Dim mail As Microsoft.Office.Interop.Outlook.MailItem = Box.Outlook.Session.GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderSentMail).Items.Cast(Of Object).Single()
         Assert.Equal("commercial@acme.fr", mail.To)
         Assert.Equal("[FenveDex] Import automatique effectué de Jean Dupont", mail.Subject)
     End Sub

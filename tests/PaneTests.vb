@@ -117,6 +117,7 @@ Public Class PaneTests
         Jean()
         Box.AddContact("Zoé Martin", "zoe@acme.fr", "Acme", "01 99 99 99 99")
         Box.AddContact("Marie Curie", "marie@curie.fr", "Radium", "")
+        File.WriteAllText(Box.Folder("mailbox/Contacts") & "0-liste.item", "MessageClass: IPM.DistList" & vbCrLf & "Subject: Liste" & vbCrLf)
         Dim pane = Box.ShowPanel()
         pane.TextBoxSearch.Text = "DUP"
         Ui.Key(pane.TextBoxSearch, Keys.Enter)

@@ -19,15 +19,21 @@ Public Class RibbonTests
     <Fact>
     Public Sub ExporterPjSavesTheSelectedMailsAttachmentsIntoThePanelsCompanyFolder()
         Folder("Inbox").Folders.Add("CRM")
+        Box.SetFolderOption("TextBoxPathSociete", "societes")
+        Box.AddContact("Alain Martin", "alain@initech.fr", "Initech", "")
         Box.AddMail("Devis", "paul@globex.fr", "", "devis.pdf")
-        Host.Window.SelectItems(0)
+        Box.AddMail("Plan", "paul@globex.fr", "", "plan.pdf")
+        System.Windows.Forms.Application.DoEvents()
+        Host.Window.SelectItems(0, 1)
         Dim globex = Box.Folder("societes").TrimEnd("/"c) & "\Globex\"
         ThisAddIn.CustomPanel.Currentfolder = globex
-        Using answers As New Dialogs(MsgBoxResult.Yes)
+        Dim saved = "1 Fichier(s)s sauvegardé(s)." & vbNewLine & "Trier l'email ?"
+        Using answers As New Dialogs(MsgBoxResult.Yes, MsgBoxResult.No, MsgBoxResult.Yes, MsgBoxResult.No)
             Ribbon.ButtonExportPj.PerformClick()
-            Assert.Equal({"Enregistrer tous les fichiers dans " & globex, "1 Fichier(s)s sauvegardé(s)." & vbNewLine & "Trier l'email ?"}, answers.Messages)
+            Assert.Equal({"Enregistrer tous les fichiers dans " & globex, saved, "Enregistrer tous les fichiers dans " & globex, saved}, answers.Messages)
         End Using
         Assert.Equal("contenu de devis.pdf", File.ReadAllText(Box.Folder("societes/Globex") & "devis.pdf"))
+        Assert.Equal("contenu de plan.pdf", File.ReadAllText(Box.Folder("societes/Globex") & "plan.pdf"))
     End Sub
 
     <Fact>
@@ -97,7 +103,18 @@ Public Class RibbonTests
         c.HomeTelephoneNumber = "+33 4 11 22 33 44"
         c.Home2TelephoneNumber = "04 55 66 77 88"
         c.Save()
-        Ribbon.ButtonLoadContacts.PerformClick()
+        ' With no contacts folder set, the one picked is kept and loaded.
+        Box.SetOption("TextBoxPathPstContacts", "")
+        Using answers As New Dialogs()
+            answers.Handle("Sélectionner un dossier") = Sub(f)
+                                                            Dim tree = f.Controls.OfType(Of TreeView).Single()
+                                                            tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Contacts")
+                                                            f.DialogResult = DialogResult.OK
+                                                        End Sub
+            Ribbon.ButtonLoadContacts.PerformClick()
+            Assert.Equal({"Selectionnez le répertoire contenant vos contacts", "[Sélectionner un dossier]"}, answers.Messages)
+        End Using
+        Assert.Equal("\\mailbox\Contacts", Utils.Get_Path_PST_Contacts())
         For Each phone In {"0102030405", "0199887766", "0411223344", "0455667788", "0611223344"}
             Assert.Equal("Jean Dupont#" & phone & "#jean@acme.fr#Acme", Utils.collContactsNameByPhone(phone))
         Next
@@ -134,6 +151,12 @@ Public Class RibbonTests
         Assert.Equal("Commande", Folder("Inbox\CRM\Acme").Items(1).Subject)
         Assert.Equal("Devis", Folder("Inbox\CRM\globex.fr").Items(1).Subject)
         Assert.Equal({"Sans adresse"}, Folder("Inbox").Items.Cast(Of MailItem).Select(Function(m) m.Subject))
+        ' Without the contacts folder, the mail domain names the folder.
+        Utils.PstFolderContact = Nothing
+        Box.AddMail("Relance", "jean@acme.fr")
+        Host.Window.SelectItems(1)
+        Ribbon.ButtonRanger.PerformClick()
+        Assert.Equal("Relance", Folder("Inbox\CRM\acme.fr").Items(1).Subject)
     End Sub
 
     Private Function Modeles() As String
@@ -164,6 +187,10 @@ Public Class RibbonTests
     <Fact>
     Public Sub TemplatesAreCreatedListedReloadedAndDeleted()
         Dim folder = Modeles()
+        Using New Dialogs(New Object() {Nothing})
+            Ribbon.ButtonNewModele.PerformClick()
+        End Using
+        Assert.Empty(Directory.GetFiles(folder))
         Using answers As New Dialogs("Relance")
             Ribbon.ButtonNewModele.PerformClick()
             Assert.Equal({"Nom du modele (pas de catactères spéciaux svp)?"}, answers.Messages)

@@ -171,6 +171,7 @@ Public Class SoftphoneTests
     <Fact>
     Public Sub ExporterContactsWritesTheDatabaseAndOnYesTheSoftphoneAndNfonLists()
         Box.AddContact("Jean Dupont", "jean@acme.fr", "Acme", "01 02 03 04 05", "06 11 22 33 44")
+        Box.AddContact("Dupont & Fils", "", "Dupont", "01 22 33 44 55")
         Dim ribbon = StartHost().Ribbons.OfType(Of Ribbon1).Single()
         Using New Dialogs(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Ok)
             ribbon.V.PerformClick()
@@ -178,6 +179,9 @@ Public Class SoftphoneTests
         Assert.Equal("Jean Dupont", Utils.ReadIniFile(Utils.Get_iniDatabase(), "DATABASE", "0611223344", ""))
         Assert.Contains("<contact number=""0102030405""  name=""Jean Dupont""  presence=""0"" directory=""0"">", File.ReadAllLines(Sip & "contact.xml"))
         Assert.Contains("Jean Dupont;+33611223344;;;", File.ReadAllLines(Sip & "contact.csv"))
+        Dim xml As New System.Xml.XmlDocument()
+        xml.Load(Sip & "contact.xml")
+        Assert.Contains("Dupont & Fils", xml.GetElementsByTagName("contact").Cast(Of System.Xml.XmlElement).Select(Function(e) e.GetAttribute("name")))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -39,6 +39,15 @@ Public Class UtilsTests
         Assert.True(Utils.DirExe().EndsWith("\"))
     End Sub
 
+    <Fact>
+    Public Sub ACopyReplacesALargerDestinationWhole()
+        Dim source = Path.Combine(Box.Root, "source.txt"), copy = Path.Combine(Box.Root, "copy.txt")
+        File.WriteAllText(source, "court")
+        File.WriteAllText(copy, "un texte bien plus long")
+        Assert.True(Utils.CopyFile(source, copy, ""))
+        Assert.Equal("court", File.ReadAllText(copy))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Box.Dispose()
     End Sub

@@ -41,7 +41,7 @@ Partial Class FormCallAction
         Me.Label1 = New System.Windows.Forms.Label()
         Me.ComboBoxHelpdesk = New System.Windows.Forms.ComboBox()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.ButtonEitdParams = New System.Windows.Forms.Button()
+        Me.ButtonEditParams = New System.Windows.Forms.Button()
         Me.ButtonAdd = New System.Windows.Forms.Button()
         Me.ButtonMailFolder = New System.Windows.Forms.Button()
         Me.ButtonPathSociete = New System.Windows.Forms.Button()
@@ -230,16 +230,16 @@ Partial Class FormCallAction
         Me.Label5.TabIndex = 119
         Me.Label5.Text = "Helpdesk : type de demande"
         '
-        'ButtonEitdParams
+        'ButtonEditParams
         '
-        Me.ButtonEitdParams.Image = My.Resources.Resources.icons8_modifier_16
-        Me.ButtonEitdParams.ImageAlign = System.Drawing.ContentAlignment.TopCenter
-        Me.ButtonEitdParams.Location = New System.Drawing.Point(255, 173)
-        Me.ButtonEitdParams.Name = "ButtonEitdParams"
-        Me.ButtonEitdParams.Size = New System.Drawing.Size(33, 23)
-        Me.ButtonEitdParams.TabIndex = 120
-        Me.ButtonEitdParams.TextAlign = System.Drawing.ContentAlignment.BottomCenter
-        Me.ButtonEitdParams.UseVisualStyleBackColor = True
+        Me.ButtonEditParams.Image = My.Resources.Resources.icons8_modifier_16
+        Me.ButtonEditParams.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ButtonEditParams.Location = New System.Drawing.Point(255, 173)
+        Me.ButtonEditParams.Name = "ButtonEditParams"
+        Me.ButtonEditParams.Size = New System.Drawing.Size(33, 23)
+        Me.ButtonEditParams.TabIndex = 120
+        Me.ButtonEditParams.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.ButtonEditParams.UseVisualStyleBackColor = True
         '
         'ButtonAdd
         '
@@ -312,7 +312,7 @@ Partial Class FormCallAction
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(638, 567)
-        Me.Controls.Add(Me.ButtonEitdParams)
+        Me.Controls.Add(Me.ButtonEditParams)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.ComboBoxHelpdesk)
         Me.Controls.Add(Me.ButtonAdd)
@@ -370,6 +370,6 @@ Partial Class FormCallAction
     Friend WithEvents ButtonAdd As Button
     Friend WithEvents ComboBoxHelpdesk As ComboBox
     Friend WithEvents Label5 As Label
-    Friend WithEvents ButtonEitdParams As Button
+    Friend WithEvents ButtonEditParams As Button
     Friend WithEvents ToolStripButton1 As ToolStripButton
 End Class

@@ -340,7 +340,7 @@ Public Class FormCallAction
       RichTextBox1.Text = "Appel du " & Now & " " & ComboBoxCallActions.Text & vbCrLf & vbCrLf & "____________________________________________________________" & vbCrLf & RichTextBox1.Text
    End Sub
 
-   Private Sub ButtonEitdParams_Click(sender As Object, e As EventArgs) Handles ButtonEitdParams.Click
+   Private Sub ButtonEditParams_Click(sender As Object, e As EventArgs) Handles ButtonEditParams.Click
       ' Edits to the file only reach the combo the next time the window loads.
       ShellExecuteMitarix(Get_PATH_ModelesMsg() & "helpdesk_type.txt", "", False)
    End Sub

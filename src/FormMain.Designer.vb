@@ -39,7 +39,7 @@ Partial Class FormMain
         Me.Label24 = New System.Windows.Forms.Label()
         Me.ButtonSelFile = New System.Windows.Forms.Button()
         Me.Label23 = New System.Windows.Forms.Label()
-        Me.ButtonEitdParams = New System.Windows.Forms.Button()
+        Me.ButtonEditParams = New System.Windows.Forms.Button()
         Me.TextBoxTelLog = New System.Windows.Forms.TextBox()
         Me.Label22 = New System.Windows.Forms.Label()
         Me.Button7 = New System.Windows.Forms.Button()
@@ -253,7 +253,7 @@ Partial Class FormMain
         Me.TabPage1.Controls.Add(Me.Label24)
         Me.TabPage1.Controls.Add(Me.ButtonSelFile)
         Me.TabPage1.Controls.Add(Me.Label23)
-        Me.TabPage1.Controls.Add(Me.ButtonEitdParams)
+        Me.TabPage1.Controls.Add(Me.ButtonEditParams)
         Me.TabPage1.Controls.Add(Me.TextBoxTelLog)
         Me.TabPage1.Controls.Add(Me.Label22)
         Me.TabPage1.Controls.Add(Me.Button7)
@@ -323,16 +323,16 @@ Partial Class FormMain
         Me.Label23.TabIndex = 109
         Me.Label23.Text = "Edition manuelle des Paramètres"
         '
-        'ButtonEitdParams
+        'ButtonEditParams
         '
-        Me.ButtonEitdParams.Image = My.Resources.Resources.icons8_créer_un_nouveau_30
-        Me.ButtonEitdParams.ImageAlign = System.Drawing.ContentAlignment.TopCenter
-        Me.ButtonEitdParams.Location = New System.Drawing.Point(466, 204)
-        Me.ButtonEitdParams.Name = "ButtonEitdParams"
-        Me.ButtonEitdParams.Size = New System.Drawing.Size(101, 48)
-        Me.ButtonEitdParams.TabIndex = 108
-        Me.ButtonEitdParams.TextAlign = System.Drawing.ContentAlignment.BottomCenter
-        Me.ButtonEitdParams.UseVisualStyleBackColor = True
+        Me.ButtonEditParams.Image = My.Resources.Resources.icons8_créer_un_nouveau_30
+        Me.ButtonEditParams.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ButtonEditParams.Location = New System.Drawing.Point(466, 204)
+        Me.ButtonEditParams.Name = "ButtonEditParams"
+        Me.ButtonEditParams.Size = New System.Drawing.Size(101, 48)
+        Me.ButtonEditParams.TabIndex = 108
+        Me.ButtonEditParams.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.ButtonEditParams.UseVisualStyleBackColor = True
         '
         'TextBoxTelLog
         '
@@ -1402,7 +1402,7 @@ Partial Class FormMain
     Friend WithEvents Label22 As Label
     Friend WithEvents Button7 As Button
     Friend WithEvents Label23 As Label
-    Friend WithEvents ButtonEitdParams As Button
+    Friend WithEvents ButtonEditParams As Button
     Friend WithEvents TextBoxFileActionJournalAppels As TextBox
     Friend WithEvents Label24 As Label
     Friend WithEvents ButtonSelFile As Button

@@ -10,7 +10,7 @@ Public Class FormMain
         Me.Close()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
+    Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
         SaveParams()
         MsgBox("Paramètres enregistrés.", MsgBoxStyle.Information)
         Me.Close()
@@ -363,7 +363,7 @@ Public Class FormMain
         SelRep(TextBoxTelLog)
     End Sub
 
-    Private Sub ButtonEitdParams_Click(sender As Object, e As EventArgs) Handles ButtonEitdParams.Click
+    Private Sub ButtonEditParams_Click(sender As Object, e As EventArgs) Handles ButtonEditParams.Click
         ShellExecuteMitarix(GetIniFile(), "", False)
     End Sub
 

@@ -112,7 +112,7 @@ Public Class FormNotes
         End With
     End Sub
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButtonBold.Click
+    Private Sub ToolStripButtonBold_Click(sender As Object, e As EventArgs) Handles ToolStripButtonBold.Click
 
         Dim currentFont As System.Drawing.Font = RichTextBox1.SelectionFont
         Dim FontStyle As System.Drawing.FontStyle

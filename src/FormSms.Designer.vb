@@ -23,7 +23,7 @@ Partial Class FormSms
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.ButtonEitdParams = New System.Windows.Forms.Button()
+        Me.ButtonEditParams = New System.Windows.Forms.Button()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
@@ -31,7 +31,7 @@ Partial Class FormSms
         Me.TextBoxTitre = New System.Windows.Forms.TextBox()
         Me.TextBoxDate = New System.Windows.Forms.TextBox()
         Me.TextBoxSms = New System.Windows.Forms.TextBox()
-        Me.ComboBoxCallActions = New System.Windows.Forms.ComboBox()
+        Me.ComboBoxSmsModeles = New System.Windows.Forms.ComboBox()
         Me.LabelCount = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TextBoxNumTel = New System.Windows.Forms.TextBox()
@@ -45,7 +45,7 @@ Partial Class FormSms
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.ButtonEitdParams)
+        Me.GroupBox1.Controls.Add(Me.ButtonEditParams)
         Me.GroupBox1.Controls.Add(Me.Label4)
         Me.GroupBox1.Controls.Add(Me.Label3)
         Me.GroupBox1.Controls.Add(Me.Label2)
@@ -61,16 +61,16 @@ Partial Class FormSms
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Détails du sms"
         '
-        'ButtonEitdParams
+        'ButtonEditParams
         '
-        Me.ButtonEitdParams.Image = Global.FenveDex.My.Resources.Resources.icons8_créer_un_nouveau_30
-        Me.ButtonEitdParams.ImageAlign = System.Drawing.ContentAlignment.TopCenter
-        Me.ButtonEitdParams.Location = New System.Drawing.Point(434, 61)
-        Me.ButtonEitdParams.Name = "ButtonEitdParams"
-        Me.ButtonEitdParams.Size = New System.Drawing.Size(57, 34)
-        Me.ButtonEitdParams.TabIndex = 109
-        Me.ButtonEitdParams.TextAlign = System.Drawing.ContentAlignment.BottomCenter
-        Me.ButtonEitdParams.UseVisualStyleBackColor = True
+        Me.ButtonEditParams.Image = Global.FenveDex.My.Resources.Resources.icons8_créer_un_nouveau_30
+        Me.ButtonEditParams.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ButtonEditParams.Location = New System.Drawing.Point(434, 61)
+        Me.ButtonEditParams.Name = "ButtonEditParams"
+        Me.ButtonEditParams.Size = New System.Drawing.Size(57, 34)
+        Me.ButtonEditParams.TabIndex = 109
+        Me.ButtonEditParams.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.ButtonEditParams.UseVisualStyleBackColor = True
         '
         'Label4
         '
@@ -136,14 +136,14 @@ Partial Class FormSms
         Me.TextBoxSms.Size = New System.Drawing.Size(474, 126)
         Me.TextBoxSms.TabIndex = 100
         '
-        'ComboBoxCallActions
+        'ComboBoxSmsModeles
         '
-        Me.ComboBoxCallActions.FormattingEnabled = True
-        Me.ComboBoxCallActions.Location = New System.Drawing.Point(20, 121)
-        Me.ComboBoxCallActions.Margin = New System.Windows.Forms.Padding(2)
-        Me.ComboBoxCallActions.Name = "ComboBoxCallActions"
-        Me.ComboBoxCallActions.Size = New System.Drawing.Size(406, 21)
-        Me.ComboBoxCallActions.TabIndex = 104
+        Me.ComboBoxSmsModeles.FormattingEnabled = True
+        Me.ComboBoxSmsModeles.Location = New System.Drawing.Point(20, 121)
+        Me.ComboBoxSmsModeles.Margin = New System.Windows.Forms.Padding(2)
+        Me.ComboBoxSmsModeles.Name = "ComboBoxSmsModeles"
+        Me.ComboBoxSmsModeles.Size = New System.Drawing.Size(406, 21)
+        Me.ComboBoxSmsModeles.TabIndex = 104
         '
         'LabelCount
         '
@@ -242,7 +242,7 @@ Partial Class FormSms
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.TextBoxNumTel)
         Me.Controls.Add(Me.LabelCount)
-        Me.Controls.Add(Me.ComboBoxCallActions)
+        Me.Controls.Add(Me.ComboBoxSmsModeles)
         Me.Controls.Add(Me.ButtonSend)
         Me.Controls.Add(Me.ButtonCancel)
         Me.Controls.Add(Me.TextBoxSms)
@@ -269,9 +269,9 @@ Partial Class FormSms
     Friend WithEvents TextBoxSms As TextBox
     Friend WithEvents ButtonCancel As Button
     Friend WithEvents ButtonSend As Button
-    Friend WithEvents ComboBoxCallActions As ComboBox
+    Friend WithEvents ComboBoxSmsModeles As ComboBox
     Friend WithEvents LabelCount As Label
-    Friend WithEvents ButtonEitdParams As Button
+    Friend WithEvents ButtonEditParams As Button
     Friend WithEvents Label1 As Label
     Friend WithEvents TextBoxNumTel As TextBox
     Friend WithEvents TextBoxMultiplesNum As TextBox

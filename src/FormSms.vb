@@ -17,7 +17,7 @@ Public Class FormSms
         Close()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ButtonSend.Click
+    Private Sub ButtonSend_Click(sender As Object, e As EventArgs) Handles ButtonSend.Click
         Dim pFile As String
         Dim pReponse As String = ""
         Dim nbSms As Long
@@ -142,7 +142,7 @@ Public Class FormSms
 
     End Function
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSms.TextChanged
+    Private Sub TextBoxSms_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSms.TextChanged
         ButtonSend.Enabled = TextBoxSms.Text <> ""
         LabelCount.Text = Len(TextBoxSms.Text)
     End Sub
@@ -153,7 +153,7 @@ Public Class FormSms
         End If
 
         Dim strNomFichier As String = GET_SMS_FILE_Modeles()
-        ComboBoxCallActions.Items.Clear()
+        ComboBoxSmsModeles.Items.Clear()
 
         Try
 
@@ -165,7 +165,7 @@ Public Class FormSms
             ' Loading stops at the first blank line as well as at end of file. Nothing is mapped
             ' to "" so the loop ends.
             Do While sLine <> ""
-                ComboBoxCallActions.Items.Add(sLine)
+                ComboBoxSmsModeles.Items.Add(sLine)
                 ' Lecture d'une ligne du fichier
                 sLine = Reader.ReadLine()
                 If sLine Is Nothing Then sLine = ""
@@ -178,11 +178,11 @@ Public Class FormSms
 
     End Sub
 
-    Private Sub ComboBoxCallActions_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxCallActions.SelectedIndexChanged
-        TextBoxSms.Text = ComboBoxCallActions.Text
+    Private Sub ComboBoxSmsModeles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxSmsModeles.SelectedIndexChanged
+        TextBoxSms.Text = ComboBoxSmsModeles.Text
     End Sub
 
-    Private Sub ButtonEitdParams_Click(sender As Object, e As EventArgs) Handles ButtonEitdParams.Click
+    Private Sub ButtonEditParams_Click(sender As Object, e As EventArgs) Handles ButtonEditParams.Click
         If GET_SMS_FILE_Modeles() = "" Then
             MsgBox("Vous devez définir un fichier contenant les modeles de Sms dans les options.", vbInformation)
         Else

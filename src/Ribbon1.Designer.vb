@@ -52,7 +52,7 @@ Partial Class Ribbon1
         Me.ButtonSearch = Me.Factory.CreateRibbonButton
         Me.ButtonRanger = Me.Factory.CreateRibbonButton
         Me.ButtonExportPj = Me.Factory.CreateRibbonButton
-        Me.V = Me.Factory.CreateRibbonButton
+        Me.ButtonExportContacts = Me.Factory.CreateRibbonButton
         Me.ButtonAddNote = Me.Factory.CreateRibbonButton
         Me.Messages = Me.Factory.CreateRibbonGroup
         Me.ComboBoxModeleMsg1 = Me.Factory.CreateRibbonComboBox
@@ -110,7 +110,7 @@ Partial Class Ribbon1
         Me.GroupContact.Items.Add(Me.ButtonSearch)
         Me.GroupContact.Items.Add(Me.ButtonRanger)
         Me.GroupContact.Items.Add(Me.ButtonExportPj)
-        Me.GroupContact.Items.Add(Me.V)
+        Me.GroupContact.Items.Add(Me.ButtonExportContacts)
         Me.GroupContact.Items.Add(Me.ButtonAddNote)
         Me.GroupContact.Label = "Actions"
         Me.GroupContact.Name = "GroupContact"
@@ -199,14 +199,14 @@ Partial Class Ribbon1
         Me.ButtonExportPj.ShowImage = True
         Me.ButtonExportPj.SuperTip = "Exporter les pièces jointes PDF du mail sélectionné"
         '
-        'V
+        'ButtonExportContacts
         '
-        Me.V.ControlSize = Microsoft.Office.Core.RibbonControlSize.RibbonControlSizeLarge
-        Me.V.Image = My.Resources.Resources.icons8_ouvrir_le_cv_40
-        Me.V.Label = "Exporter Contacts"
-        Me.V.Name = "V"
-        Me.V.ShowImage = True
-        Me.V.SuperTip = "Exporter tous les contacts"
+        Me.ButtonExportContacts.ControlSize = Microsoft.Office.Core.RibbonControlSize.RibbonControlSizeLarge
+        Me.ButtonExportContacts.Image = My.Resources.Resources.icons8_ouvrir_le_cv_40
+        Me.ButtonExportContacts.Label = "Exporter Contacts"
+        Me.ButtonExportContacts.Name = "ButtonExportContacts"
+        Me.ButtonExportContacts.ShowImage = True
+        Me.ButtonExportContacts.SuperTip = "Exporter tous les contacts"
         '
         'ButtonAddNote
         '
@@ -477,7 +477,7 @@ Partial Class Ribbon1
     Friend WithEvents ToggleButtonDisabled As Microsoft.Office.Tools.Ribbon.RibbonToggleButton
     Friend WithEvents ButtonSearch As Microsoft.Office.Tools.Ribbon.RibbonButton
     Friend WithEvents ButtonLoadContacts As Microsoft.Office.Tools.Ribbon.RibbonButton
-    Friend WithEvents V As Microsoft.Office.Tools.Ribbon.RibbonButton
+    Friend WithEvents ButtonExportContacts As Microsoft.Office.Tools.Ribbon.RibbonButton
     Friend WithEvents ButtonRefreshMails As Microsoft.Office.Tools.Ribbon.RibbonButton
     Friend WithEvents ButtonClick2Call As Microsoft.Office.Tools.Ribbon.RibbonButton
     Friend WithEvents ButtonAide As Microsoft.Office.Tools.Ribbon.RibbonButton

@@ -24,7 +24,7 @@ Public Class Ribbon1
         Button3.Enabled = LicenceOK
         ButtonClick2Call.Enabled = LicenceOK
         ButtonEditModele.Enabled = LicenceOK
-        V.Enabled = LicenceOK
+        ButtonExportContacts.Enabled = LicenceOK
         ButtonExportPj.Enabled = LicenceOK
         ButtonLoadContacts.Enabled = LicenceOK
         ButtonModeleMail.Enabled = LicenceOK
@@ -50,7 +50,7 @@ Public Class Ribbon1
             SendModele()
         End Sub
 
-        Private Sub ComboBoxModeleMsg_TextChanged(sender As Object, e As RibbonControlEventArgs) Handles ComboBoxModeleMsg1.TextChanged
+        Private Sub ComboBoxModeleMsg1_TextChanged(sender As Object, e As RibbonControlEventArgs) Handles ComboBoxModeleMsg1.TextChanged
             ' Remembers the last template chosen in this list.
             LastMsgModele1 = ComboBoxModeleMsg1.Text
         End Sub
@@ -64,7 +64,7 @@ Public Class Ribbon1
         End Sub
 
         Private Sub ButtonUpdate_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonUpdate.Click
-            CheckForNewVesion()
+            CheckForNewVersion()
         End Sub
 
         Private Sub Button6_Click(sender As Object, e As RibbonControlEventArgs)
@@ -193,7 +193,7 @@ Public Class Ribbon1
         MsgBox("Chargement des modèles de mails effectué.", vbInformation)
     End Sub
 
-    Private Sub ButtonExportContavct_Click(sender As Object, e As RibbonControlEventArgs) Handles V.Click
+    Private Sub ButtonExportContacts_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonExportContacts.Click
 
 
         ShowWaitForm("Chargement ...")

@@ -28,7 +28,7 @@ Partial Class UserControl1
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButtonRefresh = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonModeSimple = New System.Windows.Forms.ToolStripButton()
-        Me.ToolStripButtonCallMobile = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButtonSms = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonEditContact = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonCreerContact = New System.Windows.Forms.ToolStripButton()
@@ -131,7 +131,7 @@ Partial Class UserControl1
         '
         Me.ToolStrip1.BackColor = System.Drawing.SystemColors.Control
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(32, 32)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonRefresh, Me.ToolStripButtonModeSimple, Me.ToolStripButtonCallMobile, Me.ToolStripButtonEditContact, Me.ToolStripSeparator1, Me.ToolStripButtonCreerContact, Me.ToolStripButtonExportPdf, Me.ToolStripSeparator2, Me.ToolStripDropDownButton1, Me.ToolStripButtonAddNote, Me.ToolStripSeparator3, Me.ToolStripSeparator4, Me.ToolStripButtonClasser, Me.ToolStripButton1, Me.ToolStripButtonSave})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonRefresh, Me.ToolStripButtonModeSimple, Me.ToolStripButtonSms, Me.ToolStripButtonEditContact, Me.ToolStripSeparator1, Me.ToolStripButtonCreerContact, Me.ToolStripButtonExportPdf, Me.ToolStripSeparator2, Me.ToolStripDropDownButton1, Me.ToolStripButtonAddNote, Me.ToolStripSeparator3, Me.ToolStripSeparator4, Me.ToolStripButtonClasser, Me.ToolStripButton1, Me.ToolStripButtonSave})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(502, 39)
@@ -158,14 +158,14 @@ Partial Class UserControl1
         Me.ToolStripButtonModeSimple.ToolTipText = "Afficher toutes les options"
         Me.ToolStripButtonModeSimple.Visible = False
         '
-        'ToolStripButtonCallMobile
+        'ToolStripButtonSms
         '
-        Me.ToolStripButtonCallMobile.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripButtonCallMobile.Image = My.Resources.Resources.icons8_sms_40
-        Me.ToolStripButtonCallMobile.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripButtonCallMobile.Name = "ToolStripButtonCallMobile"
-        Me.ToolStripButtonCallMobile.Size = New System.Drawing.Size(36, 36)
-        Me.ToolStripButtonCallMobile.Text = "Envoyer un sms"
+        Me.ToolStripButtonSms.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripButtonSms.Image = My.Resources.Resources.icons8_sms_40
+        Me.ToolStripButtonSms.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripButtonSms.Name = "ToolStripButtonSms"
+        Me.ToolStripButtonSms.Size = New System.Drawing.Size(36, 36)
+        Me.ToolStripButtonSms.Text = "Envoyer un sms"
         '
         'ToolStripButtonEditContact
         '
@@ -851,7 +851,7 @@ Partial Class UserControl1
     Friend WithEvents ToolStripButtonEditContact As ToolStripButton
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
-    Friend WithEvents ToolStripButtonCallMobile As ToolStripButton
+    Friend WithEvents ToolStripButtonSms As ToolStripButton
     Friend WithEvents StatusStrip1 As StatusStrip
     Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
     Friend WithEvents ToolStripSeparator3 As ToolStripSeparator

@@ -22,7 +22,7 @@ Public Class UserControl1
     ''' <summary>
     ''' Toggles the option and stores it in the ini file as "0" or "1" under OPTIONS.
     ''' </summary>
-    Private Sub ToolStripButtonCall_Click(sender As Object, e As EventArgs) Handles ToolStripButtonModeSimple.Click
+    Private Sub ToolStripButtonModeSimple_Click(sender As Object, e As EventArgs) Handles ToolStripButtonModeSimple.Click
         If ToolStripButtonModeSimple.Checked Then
             ToolStripButtonModeSimple.Checked = False
             PrintIniFile(GetIniFile, "OPTIONS", "ToolStripButtonModeSimple", "0")
@@ -169,7 +169,7 @@ Public Class UserControl1
 
     End Sub
 
-    Private Sub ToolStripButtonCallMobile_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCallMobile.Click
+    Private Sub ToolStripButtonSms_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSms.Click
         myFormSms = New FormSms
         myFormSms.StartSms(TextBoxContactMobile.Text, TextBoxContactSociete.Text)
     End Sub

@@ -1777,7 +1777,7 @@ ContinueForEach:
         HideWaitForm()
     End Sub
 
-    Public Function CheckForNewVesion() As String
+    Public Function CheckForNewVersion() As String
         On Error Resume Next
 
         Dim File As New WebClient

@@ -143,7 +143,7 @@ Public Class CallActionTests
         Assert.Equal("\\mailbox\Inbox\CRM\Acme", Box.Outlook.Explorers.Cast(Of Explorer).Concat(Utils.getOutlook().Explorers.Cast(Of Explorer)).Last().CurrentFolder.FolderPath)
         form.ButtonPathSociete.PerformClick()
         Assert.Equal({Box.Folder("societes") & "Acme"}, Box.Opened())
-        form.ButtonEitdParams.PerformClick()
+        form.ButtonEditParams.PerformClick()
         Assert.Equal(Box.Folder("modeles") & "helpdesk_type.txt", Box.Opened(2)(1))
     End Sub
 

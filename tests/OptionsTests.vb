@@ -195,7 +195,7 @@ Public Class OptionsTests
             Ui.DoubleClick(field)
         Next
         form.TabChemins.SelectedTab = form.TabPage1
-        form.ButtonEitdParams.PerformClick()
+        form.ButtonEditParams.PerformClick()
         Ui.Click(form.PictureBox1)
         Dim opened = Box.Opened(6)
         Assert.Equal({reg, Box.Folder("modeles"), Box.Folder("sms") & "actions_sms.txt", Box.Folder("tel") & "actions_Tel.txt",

@@ -174,7 +174,7 @@ Public Class SoftphoneTests
         Box.AddContact("Dupont & Fils", "", "Dupont", "01 22 33 44 55")
         Dim ribbon = StartHost().Ribbons.OfType(Of Ribbon1).Single()
         Using New Dialogs(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Ok)
-            ribbon.V.PerformClick()
+            ribbon.ButtonExportContacts.PerformClick()
         End Using
         Assert.Equal("Jean Dupont", Utils.ReadIniFile(Utils.Get_iniDatabase(), "DATABASE", "0611223344", ""))
         Assert.Contains("<contact number=""0102030405""  name=""Jean Dupont""  presence=""0"" directory=""0"">", File.ReadAllLines(Sip & "contact.xml"))

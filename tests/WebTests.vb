@@ -14,7 +14,7 @@ Public Class WebTests
     Private Function OpenSms() As FormSms
         Dim pane = Box.ShowPanel()
         pane.ComboBoxContacts.SelectedItem = "Jean Dupont"
-        pane.ToolStripButtonCallMobile.PerformClick()
+        pane.ToolStripButtonSms.PerformClick()
         Return Utils.myFormSms
     End Function
 
@@ -97,11 +97,11 @@ Public Class WebTests
         Box.SetOption("TextBoxSmsModele", modeles)
         Dim form = OpenSms()
         Assert.False(form.ButtonSend.Enabled)
-        form.ComboBoxCallActions.SelectedIndex = 1
+        form.ComboBoxSmsModeles.SelectedIndex = 1
         Assert.Equal("Votre commande est partie.", form.TextBoxSms.Text)
         Assert.Equal("26", form.LabelCount.Text)
         Assert.True(form.ButtonSend.Enabled)
-        form.ButtonEitdParams.PerformClick()
+        form.ButtonEditParams.PerformClick()
         Assert.Equal({modeles}, Box.Opened())
         form.TextBoxNumTel.Text = ""
         Using answers As New Dialogs()
@@ -115,7 +115,7 @@ Public Class WebTests
     Public Sub WithoutATemplatesFileTheEditButtonSaysSo()
         Dim form = OpenSms()
         Using answers As New Dialogs()
-            form.ButtonEitdParams.PerformClick()
+            form.ButtonEditParams.PerformClick()
             Assert.Equal({"Vous devez définir un fichier contenant les modeles de Sms dans les options."}, answers.Messages)
         End Using
     End Sub
@@ -124,12 +124,12 @@ Public Class WebTests
     Public Sub UpdateSaysTheVersionIsCurrentOrOpensTheSetup()
         File.WriteAllText(Services & "version.txt", Utils.LOCALVERSION)
         Using answers As New Dialogs()
-            Utils.CheckForNewVesion()
+            Utils.CheckForNewVersion()
             Assert.Equal({"Vous avez la dernière version disponible."}, answers.Messages)
         End Using
         File.WriteAllText(Services & "version.txt", "20240101")
         Using answers As New Dialogs(MsgBoxResult.Yes)
-            Utils.CheckForNewVesion()
+            Utils.CheckForNewVersion()
             Assert.StartsWith("Version : 20240101 disponible", answers.Messages(0))
             Assert.Equal("Quittez Outlook et lancer le programme d'installation.", answers.Messages(1))
         End Using

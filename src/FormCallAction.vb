@@ -25,7 +25,7 @@ Public Class FormCallAction
             Next
          End If
       Catch ex As System.Exception
-         MsgBox("Erreur ", 16, "Erreur lors du chargement des images...")
+         MsgBox("Erreur ", vbCritical, "Erreur lors du chargement des images...")
       End Try
 
       ' Combo de helpdesk
@@ -45,7 +45,7 @@ Public Class FormCallAction
          Loop
          objReader.Close()
       Catch ex As System.Exception
-         MsgBox("Erreur de lecture de : " & aPathFileHelpDesk, 16, "Erreur lors e l'ouverture du fichier conf...")
+         MsgBox("Erreur de lecture de : " & aPathFileHelpDesk, vbCritical, "Erreur lors e l'ouverture du fichier conf...")
       End Try
 
    End Sub

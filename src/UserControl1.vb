@@ -1171,11 +1171,9 @@ Public Class UserControl1
     End Sub
 
     Private Sub ListViewFiles_KeyDown(sender As Object, e As KeyEventArgs)
-        ' 116 is Keys.F5 and reloads the list, and 46 is Keys.Delete and deletes the selected
-        ' file.
-        If e.KeyValue = 116 Then
+        If e.KeyValue = Keys.F5 Then
             Call LoadFiles()
-        ElseIf e.KeyValue = 46 Then
+        ElseIf e.KeyValue = Keys.Delete Then
             DeleteSelectedFile()
         End If
 

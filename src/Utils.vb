@@ -263,13 +263,13 @@ Module Utils
             Else
                 Select Case lg
 
-                    Case 53
+                    Case ERROR_BAD_NETPATH
                         LastErr = "QA4001I Bad path could not connect to Star Directory"
-                    Case 86
+                    Case ERROR_INVALID_PASSWORD
                         LastErr = "QA4002I Invalid password could not connect to Star Directory"
-                    Case 65
+                    Case ERROR_NETWORK_ACCESS_DENIED
                         LastErr = "QA4003I Network access denied could not connect to Star Directory"
-                    Case 54
+                    Case ERROR_NETWORK_BUSY
                         LastErr = "QA4004I Network busy could not connect to Star Directory"
                     Case Else
                         LastErr = "Erreur (" & lg & ")"
@@ -687,11 +687,10 @@ Module Utils
 
     Public Function CopyFile(ByVal src As String, ByVal dst As String, ByRef anError As String) As Boolean
         ' Declare temporary variables for use in the procedure.
-        Const FO_RENAME = &H4
         Static Data() As Byte
 
         ' Number of bytes in a chunk
-        Dim BytesInChunk As Long = FOF_NOCONFIRMATION
+        Dim BytesInChunk As Long = 16
         ReDim Data(BytesInChunk - 1)
 
         ' Assign default values to the variables in the procedure.
@@ -1099,12 +1098,12 @@ Module Utils
         CleanPhoneNumber = Replace(CleanPhoneNumber, Chr(7), "", , , vbTextCompare)
 
         CleanPhoneNumber = Stringtolong(CleanPhoneNumber)
-        CleanPhoneNumber = "0" & Right(CleanPhoneNumber, "9")
+        CleanPhoneNumber = "0" & Right(CleanPhoneNumber, 9)
     End Function
 
     Public Function CleanPhoneNumberFrance(ByVal aNumber As String) As String
         CleanPhoneNumberFrance = CleanPhoneNumber(aNumber)
-        CleanPhoneNumberFrance = "+33" & Right(CleanPhoneNumberFrance, "9")
+        CleanPhoneNumberFrance = "+33" & Right(CleanPhoneNumberFrance, 9)
     End Function
 
     Public Function GetSelectText() As String
@@ -1461,7 +1460,7 @@ ContactNotFound:
 
         For Each ctObj As Object In myNewFolder2.Items
 
-            If ctObj.Class = 40 Then 'olContact
+            If ctObj.Class = OlObjectClass.olContact Then
 
                 '/* Display progress bar */
                 On Error Resume Next

@@ -158,9 +158,6 @@ Public Class FormCallAction
    End Sub
 
    Private Sub ToolStripButtonSendMail_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSendMail.Click
-      ' NumTel ne sert à rien mais pour afficher le NumTel formaté
-      Dim NumTel As String = FormatTelNumber(mNumTel)
-
       Dim olNewMail As MailItem = getOutlook.CreateItem(OlItemType.olMailItem)
       olNewMail.Subject = ""
       olNewMail.HTMLBody = GetHtmlBody()
@@ -196,7 +193,6 @@ Public Class FormCallAction
 
       Dim sBody As String = ""
       On Error Resume Next
-      Dim NumTel As String = FormatTelNumber(mNumTel)
       sBody = "Bonjour," & vbCrLf & "Vous avez un appel à traiter : " & mDateAppel
       sBody = sBody & vbCrLf & "Numéro  " & mNumTel
       sBody = sBody & vbCrLf & "Action " & ComboBoxCallActions.Text & vbCrLf
@@ -248,7 +244,6 @@ Public Class FormCallAction
    Private Function GetBody() As String
       Dim sBody As String = ""
       On Error Resume Next
-      Dim NumTel As String = FormatTelNumber(mNumTel)
       sBody = "Bonjour," & vbCrLf & "Vous avez un appel à traiter : " & mDateAppel
       sBody = sBody & vbCrLf & "Numéro  " & mNumTel
       sBody = sBody & vbCrLf & "Action " & ComboBoxCallActions.Text

@@ -128,7 +128,7 @@ Public Class FormNotes
             FontStyle = currentFont.Style + System.Drawing.FontStyle.Bold
         End If
         RichTextBox1.SelectionFont = New Font(currentFont.FontFamily, currentFont.Size, FontStyle)
-        ToolStripButtonBold.Checked = IIf(RichTextBox1.SelectionFont.Bold = True, True, False)
+        ToolStripButtonBold.Checked = RichTextBox1.SelectionFont.Bold
         Exit Sub
     End Sub
 
@@ -190,7 +190,7 @@ Public Class FormNotes
             FontStyle = currentFont.Style + System.Drawing.FontStyle.Italic
         End If
         RichTextBox1.SelectionFont = New Font(currentFont.FontFamily, currentFont.Size, FontStyle)
-        ToolStripButtonItalic.Checked = IIf(RichTextBox1.SelectionFont.Italic = True, True, False)
+        ToolStripButtonItalic.Checked = RichTextBox1.SelectionFont.Italic
         Exit Sub
     End Sub
 
@@ -205,7 +205,7 @@ Public Class FormNotes
             FontStyle = currentFont.Style + System.Drawing.FontStyle.Underline
         End If
         RichTextBox1.SelectionFont = New Font(currentFont.FontFamily, currentFont.Size, FontStyle)
-        ToolStripButtonUnderline.Checked = IIf(RichTextBox1.SelectionFont.Underline = True, True, False)
+        ToolStripButtonUnderline.Checked = RichTextBox1.SelectionFont.Underline
         Exit Sub
 
     End Sub
@@ -240,9 +240,9 @@ Public Class FormNotes
             ToolStripButtonUnderline.Checked = RichTextBox1.SelectionFont.Underline
             ToolStripButtonItalic.Checked = RichTextBox1.SelectionFont.Italic
         End If
-        ToolStripButtonLeft.Checked = IIf(RichTextBox1.SelectionAlignment = HorizontalAlignment.Left, True, False)
-        ToolStripButtonCenter.Checked = IIf(RichTextBox1.SelectionAlignment = HorizontalAlignment.Center, True, False)
-        ToolStripButtonRight.Checked = IIf(RichTextBox1.SelectionAlignment = HorizontalAlignment.Right, True, False)
+        ToolStripButtonLeft.Checked = RichTextBox1.SelectionAlignment = HorizontalAlignment.Left
+        ToolStripButtonCenter.Checked = RichTextBox1.SelectionAlignment = HorizontalAlignment.Center
+        ToolStripButtonRight.Checked = RichTextBox1.SelectionAlignment = HorizontalAlignment.Right
         ToolStripButtonBullet.Checked = (RichTextBox1.SelectionBullet)
     End Sub
 
@@ -255,7 +255,6 @@ Public Class FormNotes
 
     Private Sub ToolStripButton1_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         If Not (FontDialog1.ShowDialog() = DialogResult.Cancel) Then
-            RichTextBox1.SelectionFont = FontDialog1.Font
             RichTextBox1.SelectionFont = FontDialog1.Font
         End If
     End Sub

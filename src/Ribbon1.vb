@@ -390,9 +390,6 @@ Public Class Ribbon1
 
     Private Sub ButtonHelpDeskClose_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonHelpDeskClose.Click
 
-        Dim Coll As New Collection
-        Dim item As Object
-
         Dim CurrentMailItem As Microsoft.Office.Interop.Outlook.MailItem = GetSelectedEmailObj()
         If CurrentMailItem IsNot Nothing Then
             HelpDeskSendResponse(CurrentMailItem, "", "", False)

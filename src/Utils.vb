@@ -201,7 +201,6 @@ Module Utils
 
 
     Public Function FileExists(ByVal sSource As String) As Boolean
-        Dim lResult As Long
         Dim FindData As WIN32_FIND_DATA
         Dim Handle As Long
 
@@ -244,8 +243,6 @@ Module Utils
     Public Function MapDrive(ByVal DriveLetter As String, ByVal UNCPath As String, ByVal strUsername As String, ByVal strPassword As String, ByRef LastErr As String) As Boolean
         Dim nr As NETRESOURCE
         Dim lg As Integer
-
-        Dim mFunction As Long
 
         If DriveLetter = "" Then
         Else
@@ -293,8 +290,6 @@ Module Utils
 
         Dim lg As Integer
 
-        Dim mFunction As Long
-
         lg = WNetCancelConnection2(DriveLetter & ":", 0, ForceDisconnect)
 
         If lg = 0 Then
@@ -321,7 +316,6 @@ Module Utils
     Public Function ReadIniFile(ByVal TheIniFile As String, ByVal aSection As String, ByVal aKey As String, ByVal defValue As String) As String
         On Error Resume Next
         Dim MystringBuilder As New System.Text.StringBuilder(500)
-        Dim llReturnedStringLength As Integer
 
         Dim IniFile As New IniFile()
         IniFile.Load(TheIniFile, False)
@@ -331,10 +325,10 @@ Module Utils
         Dim MyBytes() As Byte
         MyBytes = MyEncoder.GetBytes(MystringBuilder.ToString())
 
-        Dim MyByteCount As String
-        MyByteCount = MyEncoder.GetString(MyBytes)
+        Dim MyValue As String
+        MyValue = MyEncoder.GetString(MyBytes)
 
-        Return MyByteCount
+        Return MyValue
 
         On Error GoTo 0
 
@@ -353,8 +347,6 @@ Module Utils
 
         On Error Resume Next
         Dim EndTime As DateTime
-        EndTime = Now()
-        EndTime.AddSeconds(1.0 / 86400.0)
         EndTime = Now()
         EndTime = EndTime.AddSeconds(1.0 / 86400.0)
 
@@ -382,8 +374,6 @@ Module Utils
 
         On Error Resume Next
         Dim EndTime As DateTime
-        EndTime = Now()
-        EndTime.AddSeconds(1.0 / 86400.0)
         EndTime = Now()
         EndTime = EndTime.AddSeconds(1.0 / 86400.0)
 
@@ -625,7 +615,6 @@ Module Utils
 
     Sub DeleteAllFileInFolder(ByVal aRep As String)
         On Error Resume Next
-        On Error Resume Next
 
         For Each dFiles In System.IO.Directory.GetFiles(aRep)
             System.IO.File.Delete(dFiles)
@@ -637,8 +626,6 @@ Module Utils
 
     Public Sub WindowsCopyFile(ByRef sSource As String, ByRef sDestination As String)
         Dim lRes As Long
-        Dim lHwnd As Long
-        Dim sParam As String
         Dim OpStruct As SHFILEOPSTRUCT
         With OpStruct
             .wFunc = FO_COPY
@@ -663,8 +650,6 @@ Module Utils
 
 
     Function getContentFile(ByRef aFile As String) As String
-        Dim mStr As String = ""
-
         On Error Resume Next
         If IsFileExist(aFile) Then
             getContentFile = System.IO.File.ReadAllText(aFile, System.Text.Encoding.UTF8)
@@ -791,8 +776,6 @@ Module Utils
             For Each aFile As String In files
                 If System.IO.File.Exists(aFile) Then
 
-                    Dim destFile As String = String.Empty
-                    destFile = System.IO.Path.GetFileName(aFile)
                     On Error Resume Next
                     System.IO.File.Delete(aFile)
                     On Error GoTo 0
@@ -1147,8 +1130,6 @@ Module Utils
         objApp = getOutlook()
 
         On Error Resume Next
-        Dim colInspectors As Outlook.Inspectors
-        Dim n As Object
         With objApp
             Select Case TypeName(.ActiveWindow)
                 Case "Explorer"
@@ -1291,9 +1272,6 @@ Module Utils
         ThisAddIn.CustomPanel.ToolStripStatusLabel1.Text = "Appel Sip --->"
 
         aPhoneNumber = CleanPhoneNumber(aPhoneNumber)
-        Dim I As Integer
-        Dim res As Boolean = Int32.TryParse(aPhoneNumber, I)
-
         Dim myParams As String = "--action=dial --name=callto --params=""" & Utils.Get_SIP_PREFIXE() & "+33" & Right(aPhoneNumber, 9) & """"
 
         StartCall = ShellExecuteMitarix(Utils.Get_Sip_ExePathCall(), myParams)
@@ -1784,8 +1762,6 @@ ContinueForEach:
         Dim adresse As New Uri(Get_Update_URL() & "version.txt")
         Dim html As String
 
-        Dim oResults As Long = 0
-
         pagehtml = File.DownloadData(adresse)
         html = System.Text.Encoding.ASCII.GetString(pagehtml)
 
@@ -2269,7 +2245,6 @@ ContinueForEach:
         On Error Resume Next
         Dim mItems As Outlook.Items
         Dim mContact As Outlook.ContactItem
-        Dim mPhone As String
 
         mItems = PstFolderContact.Items
         mContact = mItems.Find("[Email1Address] = '" & Replace(ContactEmail, "'", "''") & "'")
@@ -2296,7 +2271,6 @@ ContinueForEach:
         On Error Resume Next
         Dim mItems As Outlook.Items
         Dim mContact As Outlook.ContactItem
-        Dim mPhone As String
 
         mItems = PstFolderContact.Items
         mContact = mItems.Find("[BusinessTelephoneNumber] = '" & aPhone & "'")

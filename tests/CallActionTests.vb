@@ -1,6 +1,6 @@
 Imports Microsoft.Office.Interop.Outlook
 
-''' <summary>The call-action window (H), opened from the pane's "Helpdesk : Créer Ticket".</summary>
+''' <summary>The call-action window, opened from the pane's "Helpdesk : Créer Ticket".</summary>
 Public Class CallActionTests
     Implements IDisposable
     Private ReadOnly Box As New Sandbox()

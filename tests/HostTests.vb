@@ -1,6 +1,6 @@
 Imports Microsoft.Office.Interop.Outlook
 
-''' <summary>Start-up and shutdown of the add-in in the Outlook stand-in host (jobs A1 to A3).</summary>
+''' <summary>Start-up and shutdown of the add-in in the Outlook stand-in host.</summary>
 Public Class HostTests
     Implements IDisposable
     Private ReadOnly Box As New Sandbox()

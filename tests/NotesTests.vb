@@ -1,6 +1,6 @@
 Imports Microsoft.Office.Interop.Outlook
 
-''' <summary>The note window (G), opened from the pane's "Ajouter une note".</summary>
+''' <summary>The note window, opened from the pane's "Ajouter une note".</summary>
 Public Class NotesTests
     Implements IDisposable
     Private ReadOnly Box As New Sandbox()

@@ -1,4 +1,4 @@
-''' <summary>The options dialog (E), from its controls.</summary>
+''' <summary>The options dialog, from its controls.</summary>
 Public Class OptionsTests
     Implements IDisposable
     Private ReadOnly Box As New Sandbox()

@@ -1,6 +1,6 @@
 Imports Microsoft.Office.Interop.Outlook
 
-''' <summary>The task pane's jobs (C), from its controls, the pane shown past the licence check.</summary>
+''' <summary>The task pane's jobs, from its controls, the pane shown past the licence check.</summary>
 Public Class PaneTests
     Implements IDisposable
     Private ReadOnly Box As New Sandbox()

@@ -1,6 +1,6 @@
 Imports Microsoft.Office.Interop.Outlook
 
-''' <summary>The ribbon's jobs (B), raised from the ribbon object of the add-in started in the host.</summary>
+''' <summary>The ribbon's jobs, raised from the ribbon object of the add-in started in the host.</summary>
 Public Class RibbonTests
     Implements IDisposable
     Private ReadOnly Box As New Sandbox()

@@ -1,4 +1,4 @@
-''' <summary>The pane's scanner (C15) and file previews (C13), on the scanner and Excel stand-ins.</summary>
+''' <summary>The pane's scanner and file previews, on the scanner and Excel stand-ins.</summary>
 Public Class ScannerExcelTests
     Implements IDisposable
     Private ReadOnly Box As New Sandbox()

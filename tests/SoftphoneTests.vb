@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports Microsoft.Office.Interop.Outlook
 
 ''' <summary>
-''' Calls (B2, C9), the call journal and the timer (D1 to D5), the softphone's start and watchdog,
-''' its account (E4) and contacts (B9), on the softphone stand-in.
+''' Calls, the call journal and the timer, the softphone's start and watchdog, its account and
+''' contacts, on the softphone stand-in.
 ''' </summary>
 Public Class SoftphoneTests
     Implements IDisposable

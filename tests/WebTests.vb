@@ -1,4 +1,4 @@
-''' <summary>SMS window (F), SMS tab (C18), update (B14), download and licence (E5, E6) against the web stand-in.</summary>
+''' <summary>SMS window, SMS tab, update, download and licence against the web stand-in.</summary>
 Public Class WebTests
     Implements IDisposable
     Private ReadOnly Box As New Sandbox()

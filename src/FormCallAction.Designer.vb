@@ -27,7 +27,7 @@ Partial Class FormCallAction
         Me.ToolStripButtonSave = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonSendMail = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonAddRdv = New System.Windows.Forms.ToolStripButton()
-        Me.ToolStripButtonAddTAsk = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButtonAddTask = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.TextBoxContactSociete = New System.Windows.Forms.TextBox()
@@ -65,7 +65,7 @@ Partial Class FormCallAction
         'ToolStrip1
         '
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(30, 30)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonSave, Me.ToolStripButtonSendMail, Me.ToolStripButtonAddRdv, Me.ToolStripButtonAddTAsk, Me.ToolStripButton1})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonSave, Me.ToolStripButtonSendMail, Me.ToolStripButtonAddRdv, Me.ToolStripButtonAddTask, Me.ToolStripButton1})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(638, 37)
@@ -99,14 +99,14 @@ Partial Class FormCallAction
         Me.ToolStripButtonAddRdv.Size = New System.Drawing.Size(34, 34)
         Me.ToolStripButtonAddRdv.Text = "Générer un RDV"
         '
-        'ToolStripButtonAddTAsk
+        'ToolStripButtonAddTask
         '
-        Me.ToolStripButtonAddTAsk.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripButtonAddTAsk.Image = My.Resources.Resources.icons8_tâche_de_groupe_30
-        Me.ToolStripButtonAddTAsk.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripButtonAddTAsk.Name = "ToolStripButtonAddTAsk"
-        Me.ToolStripButtonAddTAsk.Size = New System.Drawing.Size(34, 34)
-        Me.ToolStripButtonAddTAsk.Text = "Générer une tache"
+        Me.ToolStripButtonAddTask.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripButtonAddTask.Image = My.Resources.Resources.icons8_tâche_de_groupe_30
+        Me.ToolStripButtonAddTask.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripButtonAddTask.Name = "ToolStripButtonAddTask"
+        Me.ToolStripButtonAddTask.Size = New System.Drawing.Size(34, 34)
+        Me.ToolStripButtonAddTask.Text = "Générer une tache"
         '
         'ToolStripButton1
         '
@@ -351,7 +351,7 @@ Partial Class FormCallAction
     Friend WithEvents ToolStripButtonSave As ToolStripButton
     Friend WithEvents ToolStripButtonSendMail As ToolStripButton
     Friend WithEvents ToolStripButtonAddRdv As ToolStripButton
-    Friend WithEvents ToolStripButtonAddTAsk As ToolStripButton
+    Friend WithEvents ToolStripButtonAddTask As ToolStripButton
     Friend WithEvents ButtonCancel As Button
     Friend WithEvents ButtonSave As Button
     Friend WithEvents ButtonMailFolder As Button

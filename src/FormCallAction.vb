@@ -187,7 +187,7 @@ Public Class FormCallAction
 
    'https://msdn.microsoft.com/fr-fr/library/bb525735.aspx
 
-   Private Sub ToolStripButtonAddTAsk_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAddTAsk.Click
+   Private Sub ToolStripButtonAddTask_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAddTask.Click
       Dim olNewTask As TaskItem = Nothing
       olNewTask = getOutlook.Session.Application.CreateItem(OlItemType.olTaskItem)
 

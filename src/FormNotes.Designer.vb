@@ -38,7 +38,7 @@ Partial Class FormNotes
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonSendMail = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonAddRdv = New System.Windows.Forms.ToolStripButton()
-        Me.ToolStripButtonAddTAsk = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButtonAddTask = New System.Windows.Forms.ToolStripButton()
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
         Me.FontDialog1 = New System.Windows.Forms.FontDialog()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
@@ -65,7 +65,7 @@ Partial Class FormNotes
         'ToolStrip1
         '
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(30, 30)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonSave, Me.ToolStripButton1, Me.ToolStripButtonBold, Me.ToolStripButtonItalic, Me.ToolStripButtonUnderline, Me.ToolStripButtonColor, Me.ToolStripButtonBullet, Me.ToolStripButtonLeft, Me.ToolStripButtonCenter, Me.ToolStripButtonRight, Me.ToolStripButtonInsertPicture, Me.ToolStripSeparator1, Me.ToolStripButtonSendMail, Me.ToolStripButtonAddRdv, Me.ToolStripButtonAddTAsk})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonSave, Me.ToolStripButton1, Me.ToolStripButtonBold, Me.ToolStripButtonItalic, Me.ToolStripButtonUnderline, Me.ToolStripButtonColor, Me.ToolStripButtonBullet, Me.ToolStripButtonLeft, Me.ToolStripButtonCenter, Me.ToolStripButtonRight, Me.ToolStripButtonInsertPicture, Me.ToolStripSeparator1, Me.ToolStripButtonSendMail, Me.ToolStripButtonAddRdv, Me.ToolStripButtonAddTask})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(889, 37)
@@ -194,14 +194,14 @@ Partial Class FormNotes
         Me.ToolStripButtonAddRdv.Size = New System.Drawing.Size(34, 34)
         Me.ToolStripButtonAddRdv.Text = "Générer un RDV"
         '
-        'ToolStripButtonAddTAsk
+        'ToolStripButtonAddTask
         '
-        Me.ToolStripButtonAddTAsk.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripButtonAddTAsk.Image = My.Resources.Resources.icons8_tâche_de_groupe_30
-        Me.ToolStripButtonAddTAsk.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripButtonAddTAsk.Name = "ToolStripButtonAddTAsk"
-        Me.ToolStripButtonAddTAsk.Size = New System.Drawing.Size(34, 34)
-        Me.ToolStripButtonAddTAsk.Text = "Générer une tache"
+        Me.ToolStripButtonAddTask.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripButtonAddTask.Image = My.Resources.Resources.icons8_tâche_de_groupe_30
+        Me.ToolStripButtonAddTask.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripButtonAddTask.Name = "ToolStripButtonAddTask"
+        Me.ToolStripButtonAddTask.Size = New System.Drawing.Size(34, 34)
+        Me.ToolStripButtonAddTask.Text = "Générer une tache"
         '
         'OpenFileDialog1
         '
@@ -305,7 +305,7 @@ Partial Class FormNotes
     Friend WithEvents ToolStripButtonAddRdv As ToolStripButton
     Friend WithEvents ToolStrip1 As ToolStrip
     Friend WithEvents ToolStripButtonSendMail As ToolStripButton
-    Friend WithEvents ToolStripButtonAddTAsk As ToolStripButton
+    Friend WithEvents ToolStripButtonAddTask As ToolStripButton
     Friend WithEvents ToolStripButtonBold As ToolStripButton
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents ToolStripButtonSave As ToolStripButton

@@ -53,7 +53,7 @@ Public Class FormNotes
     ''' <summary>
     ''' An empty mFileName makes SaveMe create a new file instead of overwriting one.
     ''' </summary>
-    Sub StartNOte(ContactEmail As String, Societe As String)
+    Sub StartNote(ContactEmail As String, Societe As String)
         On Error Resume Next
 
         mContact = ContactEmail
@@ -102,7 +102,7 @@ Public Class FormNotes
         End With
     End Sub
 
-    Private Sub ToolStripButtonAddTAsk_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAddTAsk.Click
+    Private Sub ToolStripButtonAddTask_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAddTask.Click
         Dim MyItem As Outlook.TaskItem = Nothing
         MyItem = getOutlook().Session.Application.CreateItem(Microsoft.Office.Interop.Outlook.OlItemType.olTaskItem)
         With MyItem

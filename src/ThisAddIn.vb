@@ -70,9 +70,9 @@ Public NotInheritable Class ThisAddIn
         If myFirstShell = "" Then
             MsgBox("Premier lancement, Merci de vérifier vos options.", vbInformation)
             Utils.PrintIniFile(Utils.GetIniFile, "OPTIONS", "FIRST_SHELL", Now)
-            Dim f3 As New FormMain
-            f3.ShowDialog()
-            f3.Dispose()
+            Dim myFormOptions As New FormMain
+            myFormOptions.ShowDialog()
+            myFormOptions.Dispose()
         End If
 
 

@@ -40,7 +40,7 @@ Public Class UserControl1
             Exit Sub
         End If
         myFormNotes = New FormNotes
-        myFormNotes.StartNOte(TextBoxContactMail.Text, TextBoxContactSociete.Text)
+        myFormNotes.StartNote(TextBoxContactMail.Text, TextBoxContactSociete.Text)
     End Sub
 
     Private Sub ToolStripButtonEDitContact_Click(sender As Object, e As EventArgs)
@@ -661,10 +661,6 @@ Public Class UserControl1
 
                 End If
 
-                If fInfo Is Nothing Then
-                    Continue For
-                End If
-
                 ' Icons are cached in ImageListExt under the associated program path, so all
                 ' extensions opened by one program share one icon. If icon extraction fails, the
                 ' key falls back to the designer "file" image.
@@ -889,7 +885,6 @@ Public Class UserControl1
             ' Company matches are appended after the name matches without checking for duplicates.
             ' Setting SelectedIndex again fires SelectedIndexChanged and reloads the first entry.
             MyContact = "*" & LCase((TextBoxSearch.Text)) & "*"
-            collContact = New Collection
             collContact = GetContactsFromSociety(MyContact)
             If Not collContact Is Nothing Then
                 For Each item In collContact
@@ -998,14 +993,14 @@ Public Class UserControl1
         Dim myParam = " -o """ & DirExe() & "scan.pdf"" --progress"
         ShellExecuteMitarix(myFirst, myParam, True)
 
-        Dim MyerainerAppels As Long
+        Dim ScanWaitSeconds As Long
         Do While Not IsFileExist(DirExe() & "scan.pdf")
             WaitFor(1)
-            MyerainerAppels = MyerainerAppels + 1
-            ShowWaitForm("Scan en cours " & MyerainerAppels & "/60")
+            ScanWaitSeconds = ScanWaitSeconds + 1
+            ShowWaitForm("Scan en cours " & ScanWaitSeconds & "/60")
             ' Polls once a second for at most 60 tries, about one minute. Closing the wait form
             ' also ends the wait.
-            If MyerainerAppels = 60 Or myFormWait.Visible = False Then
+            If ScanWaitSeconds = 60 Or myFormWait.Visible = False Then
                 HideWaitForm()
                 MsgBox("Erreur : pas de fichier scanné.", vbCritical + MsgBoxStyle.Question + vbSystemModal)
                 Exit Sub
@@ -1034,12 +1029,10 @@ Public Class UserControl1
     ''' that cannot be assigned to a MailItem ends the whole method.
     ''' </summary>
     Public Sub ExporterPj()
-        Dim search As String
         Dim myCountEmailSelected As Long
         Dim i As Long
         Dim myMailitemSelected As MailItem
         Dim myCountAttachementSuccess As Long
-        Dim myAttachement As MailItem
 
         myCountEmailSelected = getOutlook.ActiveExplorer.Selection.Count
         For i = 1 To myCountEmailSelected
@@ -1051,7 +1044,6 @@ Public Class UserControl1
             End If
             On Error GoTo 0
             If myMailitemSelected.Class = OlObjectClass.olMail Then
-                myAttachement = myMailitemSelected
                 myCountAttachementSuccess = 0
                 ' Without a prompt the answer is Yes. Only Yes saves, and Cancel skips the rest of
                 ' this email's attachments.
@@ -1059,13 +1051,13 @@ Public Class UserControl1
                 If Not Get_NoConfirmOnSave() Then
                     ASKSAVE = MsgBox("Enregistrer tous les fichiers dans " & VerifRepertoire(Currentfolder, True), MsgBoxStyle.OkCancel + vbAbortRetryIgnore + MsgBoxStyle.Question)
                 End If
-                For j As Integer = 1 To myAttachement.Attachments.Count
-                    Dim myFilenamePj As String = VerifRepertoire(Currentfolder, True) & myAttachement.Attachments(j).FileName
+                For j As Integer = 1 To myMailitemSelected.Attachments.Count
+                    Dim myFilenamePj As String = VerifRepertoire(Currentfolder, True) & myMailitemSelected.Attachments(j).FileName
                     If ASKSAVE = MsgBoxResult.Cancel Then Exit For
                     If ASKSAVE = MsgBoxResult.Yes Then
                         On Error Resume Next
 
-                        myAttachement.Attachments(j).SaveAsFile(myFilenamePj)
+                        myMailitemSelected.Attachments(j).SaveAsFile(myFilenamePj)
                         If Err.Number = 0 Then myCountAttachementSuccess = myCountAttachementSuccess + 1
                         If Err.Number Then
                             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
@@ -1100,11 +1092,9 @@ Public Class UserControl1
     Public Sub OpenMyExcelFile(aFile As String)
         Try
             Dim oXL As Object
-            Dim oXL1 As Object
             Dim oBooks As Object
             Dim oBook As Object
             Dim oSheet As Object
-            Dim oRng As Object
             'Getobject requires Excel to be loaded in the ROT.
             Try
                 oXL = GetObject(, "excel.application")
@@ -1261,7 +1251,7 @@ Public Class UserControl1
     Private Sub ListViewFiles_DragDrop(sender As Object, e As DragEventArgs) Handles ListViewFiles.DragDrop
         Try
             Dim myitem = getOutlook.ActiveExplorer.Selection.Item(1)
-            If CType(myitem, Object).Class = OlObjectClass.olMail Then
+            If myitem.Class = OlObjectClass.olMail Then
                 Dim olMailItem As Outlook.MailItem
                 olMailItem = myitem
                 Dim myTitle As String = CleanPathChar(olMailItem.Subject)

@@ -2040,14 +2040,14 @@ ContinueForEach:
 
         Dim myIniFile As String = Utils.Get_iniDatabase
         On Error Resume Next
-        Dim myFrom2 As StreamWriter
-        myFrom2 = My.Computer.FileSystem.OpenTextFileWriter(myIniFile, False)
+        Dim myWriter As StreamWriter
+        myWriter = My.Computer.FileSystem.OpenTextFileWriter(myIniFile, False)
 
         Dim myct As Long
 
-        If myFrom2 Is Nothing Then Exit Function
+        If myWriter Is Nothing Then Exit Function
 
-        myFrom2.WriteLine("[DATABASE]")
+        myWriter.WriteLine("[DATABASE]")
         For Each ctItem In collContactsPhone
             ShowWaitForm("Création de la base de données des contacts " & myct & "/" & collContactsPhone.Count)
             '/* Set progress bar value to object counter */
@@ -2055,10 +2055,10 @@ ContinueForEach:
             myct = myct + 1
 
             Dim aLine As String = Split(ctItem, "#")(1) & "=" & Split(ctItem, "#")(0)
-            myFrom2.WriteLine(aLine)
+            myWriter.WriteLine(aLine)
         Next
 
-        myFrom2.Close()
+        myWriter.Close()
 
 
         Utils.HideWaitForm()
@@ -2075,28 +2075,28 @@ ContinueForEach:
             Exit Function
         End If
 
-        Dim myIniFile As String = InfosNomFichier(Utils.Get_Sip_ExePath, TypeInfoFichier.InfoFichier_Chemin) & "contact.xml"
+        Dim myFile As String = InfosNomFichier(Utils.Get_Sip_ExePath, TypeInfoFichier.InfoFichier_Chemin) & "contact.xml"
         On Error Resume Next
 
-        Dim myFrom2 As StreamWriter
-        myFrom2 = My.Computer.FileSystem.OpenTextFileWriter(myIniFile, False)
-        If myFrom2 Is Nothing Then
+        Dim myWriter As StreamWriter
+        myWriter = My.Computer.FileSystem.OpenTextFileWriter(myFile, False)
+        If myWriter Is Nothing Then
             Exit Function
         End If
 
-        myFrom2.WriteLine("<contacts>")
+        myWriter.WriteLine("<contacts>")
 
 
         For Each ctItem In collContactsPhone
             Dim aLine As String = "<contact number=" & """" & Split(ctItem, "#")(1) & """" & "  name=" & """" & System.Security.SecurityElement.Escape(Split(ctItem, "#")(0)) & """" & "  presence=""0"" directory=""0"">"
-            myFrom2.WriteLine(aLine)
-            myFrom2.WriteLine("</contact>")
+            myWriter.WriteLine(aLine)
+            myWriter.WriteLine("</contact>")
         Next
 
-        myFrom2.WriteLine("</contacts>")
-        myFrom2.Close()
+        myWriter.WriteLine("</contacts>")
+        myWriter.Close()
 
-        PrintContact4Sip = collContactsPhone.Count & " contacts exportés dans " & myIniFile
+        PrintContact4Sip = collContactsPhone.Count & " contacts exportés dans " & myFile
 
         Utils.AddDebugMessage("/PrintContact4Sip")
         On Error GoTo 0
@@ -2104,22 +2104,22 @@ ContinueForEach:
 
     Public Function PrintContact4Nfon() As String
         If collContactsPhone Is Nothing Then Exit Function
-        Dim myIniFile As String = InfosNomFichier(Utils.Get_Sip_ExePath, TypeInfoFichier.InfoFichier_Chemin) & "contact.csv"
+        Dim myFile As String = InfosNomFichier(Utils.Get_Sip_ExePath, TypeInfoFichier.InfoFichier_Chemin) & "contact.csv"
 
-        Dim myFrom2 As StreamWriter
-        myFrom2 = My.Computer.FileSystem.OpenTextFileWriter(myIniFile, False)
+        Dim myWriter As StreamWriter
+        myWriter = My.Computer.FileSystem.OpenTextFileWriter(myFile, False)
 
-        myFrom2.WriteLine("displayName" & ";" & "destination" & ";" & "visibleFor" & ";" & "vpnTargetNumber" & ";" & "vpnProvider")
+        myWriter.WriteLine("displayName" & ";" & "destination" & ";" & "visibleFor" & ";" & "vpnTargetNumber" & ";" & "vpnProvider")
         Dim V As String
         For Each ctItem In collContactsPhone
             V = Replace(Left(Split(ctItem, "#")(0), 50), ";", "")
             V = V & ";" & "+33" & Right(Split(ctItem, "#")(1), 9) & ";;;"
-            myFrom2.WriteLine(V)
+            myWriter.WriteLine(V)
         Next
 
-        myFrom2.Close()
+        myWriter.Close()
 
-        PrintContact4Nfon = collContactsPhone.Count & " contacts exportés dans " & myIniFile
+        PrintContact4Nfon = collContactsPhone.Count & " contacts exportés dans " & myFile
     End Function
 
     Public Function GetSelectedEmail() As String
@@ -2326,8 +2326,8 @@ ContinueForEach:
                 ContactFolderMessageShown = True
                 MsgBox("Impossible de charger le répertoire des contacts !" & vbCrLf & Utils.Get_Path_PST_Contacts, vbCritical + MsgBoxStyle.SystemModal)
 
-                Dim myFormOptions3 As FormMain = New FormMain
-                myFormOptions3.ShowDialog()
+                Dim myFormOptions As FormMain = New FormMain
+                myFormOptions.ShowDialog()
             End If
         End If
 
@@ -2342,8 +2342,8 @@ ContinueForEach:
                 CrmFolderMessageShown = True
                 MsgBox("Impossible de charger le répertoire du CRM !" & vbCrLf & Utils.Get_Path_PST_CRM, vbCritical + MsgBoxStyle.SystemModal)
 
-                Dim myFormOptions3 As FormMain = New FormMain
-                myFormOptions3.ShowDialog()
+                Dim myFormOptions As FormMain = New FormMain
+                myFormOptions.ShowDialog()
 
             End If
         End If
@@ -2528,14 +2528,12 @@ ContinueForEach:
         Utils.SetPstContact()
         Utils.AddDebugMessage("SetPstContact()")
 
-        Dim bsk As String = ""
         Dim aList As List(Of String) = GetallFiles(Utils.Get_Plugin_G_Path, "*.csv")
         Dim aLigne As String
 
         Dim aISHeadingLine As Boolean = False
         Dim aHeadingString() As String
         Dim i As Integer
-        Dim AddDate As Long
         Dim Contact As Outlook.ContactItem
 
         Utils.AddDebugMessage("ProcessGPlugin > fichier a traiter :" & aList.Count)
@@ -2548,8 +2546,8 @@ ContinueForEach:
             On Error Resume Next
             Contact = Nothing
 
-            Dim ipls As New IO.StreamReader(aList(i))
-            aLigne = ipls.ReadLine & ""
+            Dim myReader As New IO.StreamReader(aList(i))
+            aLigne = myReader.ReadLine & ""
             If Err.Number <> 0 Then
                 Utils.AddDebugMessage("ProcessGPlugin > fichier en erreur :" & aList(i) & " ->" & Err.Description)
                 MsgBox("Plugin G > Erreur de lecture de :  " & aList(i), vbCritical, "Erreur lors de l'ouverture du fichier.")
@@ -2569,7 +2567,6 @@ ContinueForEach:
                     End If
                 Else
                     On Error Resume Next
-                    AddDate = AddDate + 1
                     Contact = PstFolderContact.Items.Add(OlItemType.olContactItem)     'Create a new contact
                     Contact.Email1Address = aSplit(13)
                     Contact.FirstName = aSplit(9)
@@ -2581,8 +2578,6 @@ ContinueForEach:
                     Contact.CompanyName = "!Prospect"
                     Contact.BusinessTelephoneNumber = FormatTelNumber(CleanPhoneNumber(aSplit(14)))
 
-                    bsk = bsk & vbCrLf & "- " & aSplit(9) & " " & aSplit(10) & " " & Contact.BusinessTelephoneNumber
-
                     For ht As Long = 0 To aHeadingString.Length - 1
                         Contact.Body = Contact.Body & vbCrLf & aHeadingString(ht) & "=" & aSplit(ht)
                     Next
@@ -2592,9 +2587,9 @@ ContinueForEach:
 
                 End If
 
-                aLigne = ipls.ReadLine & ""
+                aLigne = myReader.ReadLine & ""
             Loop
-            ipls.Close()
+            myReader.Close()
 
             My.Computer.FileSystem.RenameFile(aList(i), InfosNomFichier(aList(i), TypeInfoFichier.InfoFichier_Nom) & ".OK")
 
@@ -2700,13 +2695,13 @@ ContinueForEach:
             .Body = strBody
             .Categories = "HotLine"
 
-            Dim mSty As String = GetContactSocietyFromEmail(newMail.SenderEmailAddress)
-            If mSty = "" Then
+            Dim mSociete As String = GetContactSocietyFromEmail(newMail.SenderEmailAddress)
+            If mSociete = "" Then
                 If InStr(newMail.SenderEmailAddress, "@") > 0 Then
-                    mSty = Split(newMail.SenderEmailAddress, "@")(1)
+                    mSociete = Split(newMail.SenderEmailAddress, "@")(1)
                 End If
             End If
-            .Companies = mSty
+            .Companies = mSociete
             .Save()
         End With
 
@@ -2716,22 +2711,22 @@ ContinueForEach:
     End Function
 
     Public Sub ForcePlugin()
-        Dim myIniFile As String = Utils.Get_Path_Notes() & "activerFenveDex.reg"
+        Dim myFile As String = Utils.Get_Path_Notes() & "activerFenveDex.reg"
         On Error Resume Next
 
-        Dim myFrom2 As StreamWriter
-        myFrom2 = My.Computer.FileSystem.OpenTextFileWriter(myIniFile, False)
-        If myFrom2 Is Nothing Then
-            MsgBox("Erreur dans la création de " & myIniFile, vbInformation)
+        Dim myWriter As StreamWriter
+        myWriter = My.Computer.FileSystem.OpenTextFileWriter(myFile, False)
+        If myWriter Is Nothing Then
+            MsgBox("Erreur dans la création de " & myFile, vbInformation)
             Exit Sub
         End If
 
-        myFrom2.WriteLine("Windows Registry Editor Version 5.00")
-        myFrom2.WriteLine("[HKEY_CURRENT_USER\SOFTWARE\Policies\Microsoft\Office\16.0\Outlook\Resiliency\AddinList]")
-        myFrom2.WriteLine("FenveDex=1")
-        myFrom2.Close()
+        myWriter.WriteLine("Windows Registry Editor Version 5.00")
+        myWriter.WriteLine("[HKEY_CURRENT_USER\SOFTWARE\Policies\Microsoft\Office\16.0\Outlook\Resiliency\AddinList]")
+        myWriter.WriteLine("FenveDex=1")
+        myWriter.Close()
 
-        ShellExecuteMitarix(myIniFile, "")
+        ShellExecuteMitarix(myFile, "")
 
         On Error GoTo 0
     End Sub

@@ -123,7 +123,7 @@ Public Class CallActionTests
         Assert.Equal(60, CInt((rdv.End - rdv.Start).TotalMinutes))
         form = OpenFor("Jean Dupont")
         form.ComboBoxCallActions.SelectedItem = "1-A Rappeler"
-        form.ToolStripButtonAddTAsk.PerformClick()
+        form.ToolStripButtonAddTask.PerformClick()
         Assert.Contains("Action 1-A Rappeler", Box.Shown(Of TaskItem)().Body)
         Assert.Equal("Tasks", Utils.getOutlook().ActiveExplorer().CurrentFolder.Name)
     End Sub

@@ -89,7 +89,7 @@ Public Class NotesTests
         Assert.True(Math.Abs((rdv.Start - Now).TotalMinutes) < 1)
         Notes.ToolStripButtonSendMail.PerformClick()
         Assert.Equal({"jean@acme.fr", "Appel"}, {Box.Shown(Of MailItem)().To, Box.Shown(Of MailItem)().Subject})
-        Notes.ToolStripButtonAddTAsk.PerformClick()
+        Notes.ToolStripButtonAddTask.PerformClick()
         Assert.Equal("Appel client urgent", Box.Shown(Of TaskItem)().Body)
     End Sub
 

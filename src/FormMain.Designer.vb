@@ -122,7 +122,7 @@ Partial Class FormMain
         Me.CheckBoxPluginG = New System.Windows.Forms.CheckBox()
         Me.TextBoxPluginGPath = New System.Windows.Forms.TextBox()
         Me.Label27 = New System.Windows.Forms.Label()
-        Me.ButtonSelrepPPathG = New System.Windows.Forms.Button()
+        Me.ButtonSelRepPathG = New System.Windows.Forms.Button()
         Me.ButtonCancel = New System.Windows.Forms.Button()
         Me.ButtonSave = New System.Windows.Forms.Button()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
@@ -1120,7 +1120,7 @@ Partial Class FormMain
         Me.TabPage6.Controls.Add(Me.CheckBoxPluginG)
         Me.TabPage6.Controls.Add(Me.TextBoxPluginGPath)
         Me.TabPage6.Controls.Add(Me.Label27)
-        Me.TabPage6.Controls.Add(Me.ButtonSelrepPPathG)
+        Me.TabPage6.Controls.Add(Me.ButtonSelRepPathG)
         Me.TabPage6.Location = New System.Drawing.Point(4, 22)
         Me.TabPage6.Margin = New System.Windows.Forms.Padding(2)
         Me.TabPage6.Name = "TabPage6"
@@ -1191,16 +1191,16 @@ Partial Class FormMain
         Me.Label27.TabIndex = 88
         Me.Label27.Text = "Répertoire contenant les fichiers à surveiller"
         '
-        'ButtonSelrepPPathG
+        'ButtonSelRepPathG
         '
-        Me.ButtonSelrepPPathG.Image = CType(resources.GetObject("ButtonSelrepPPathG.Image"), System.Drawing.Image)
-        Me.ButtonSelrepPPathG.ImageAlign = System.Drawing.ContentAlignment.TopCenter
-        Me.ButtonSelrepPPathG.Location = New System.Drawing.Point(360, 57)
-        Me.ButtonSelrepPPathG.Name = "ButtonSelrepPPathG"
-        Me.ButtonSelrepPPathG.Size = New System.Drawing.Size(55, 36)
-        Me.ButtonSelrepPPathG.TabIndex = 90
-        Me.ButtonSelrepPPathG.TextAlign = System.Drawing.ContentAlignment.BottomCenter
-        Me.ButtonSelrepPPathG.UseVisualStyleBackColor = True
+        Me.ButtonSelRepPathG.Image = CType(resources.GetObject("ButtonSelRepPathG.Image"), System.Drawing.Image)
+        Me.ButtonSelRepPathG.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ButtonSelRepPathG.Location = New System.Drawing.Point(360, 57)
+        Me.ButtonSelRepPathG.Name = "ButtonSelRepPathG"
+        Me.ButtonSelRepPathG.Size = New System.Drawing.Size(55, 36)
+        Me.ButtonSelRepPathG.TabIndex = 90
+        Me.ButtonSelRepPathG.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.ButtonSelRepPathG.UseVisualStyleBackColor = True
         '
         'ButtonCancel
         '
@@ -1421,7 +1421,7 @@ Partial Class FormMain
     Friend WithEvents CheckBoxPluginG As CheckBox
     Friend WithEvents TextBoxPluginGPath As TextBox
     Friend WithEvents Label27 As Label
-    Friend WithEvents ButtonSelrepPPathG As Button
+    Friend WithEvents ButtonSelRepPathG As Button
     Friend WithEvents ButtonPluginG As Button
     Friend WithEvents CheckBoxStartSip As CheckBox
     Friend WithEvents CheckBoxSipClient As CheckBox

@@ -459,7 +459,7 @@ Public Class FormMain
         ShellExecuteMitarix("https://crm-vendor.example", "", False)
     End Sub
 
-    Private Sub ButtonSelrepPPathG_Click(sender As Object, e As EventArgs) Handles ButtonSelrepPPathG.Click
+    Private Sub ButtonSelRepPathG_Click(sender As Object, e As EventArgs) Handles ButtonSelRepPathG.Click
         SelRep(TextBoxPluginGPath)
     End Sub
 

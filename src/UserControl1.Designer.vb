@@ -55,7 +55,7 @@ Partial Class UserControl1
         Me.ToolStripMenuActionLoad = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuActionContact = New System.Windows.Forms.ToolStripMenuItem()
         Me.RéinitialiserLétatToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.RapellerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RappelerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OuvrirLeContactToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InformationsSurLeNuméroToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TableLayoutPanelMain = New System.Windows.Forms.TableLayoutPanel()
@@ -318,7 +318,7 @@ Partial Class UserControl1
         'ContextMenuStrip2
         '
         Me.ContextMenuStrip2.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuActionRename, Me.ToolStripMenuAction, Me.ToolStripMenuActionLoad, Me.ToolStripMenuActionContact, Me.RéinitialiserLétatToolStripMenuItem, Me.RapellerToolStripMenuItem, Me.OuvrirLeContactToolStripMenuItem, Me.InformationsSurLeNuméroToolStripMenuItem})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuActionRename, Me.ToolStripMenuAction, Me.ToolStripMenuActionLoad, Me.ToolStripMenuActionContact, Me.RéinitialiserLétatToolStripMenuItem, Me.RappelerToolStripMenuItem, Me.OuvrirLeContactToolStripMenuItem, Me.InformationsSurLeNuméroToolStripMenuItem})
         Me.ContextMenuStrip2.Name = "ContextMenuStrip2"
         Me.ContextMenuStrip2.Size = New System.Drawing.Size(223, 212)
         Me.ContextMenuStrip2.Text = "Actions"
@@ -357,12 +357,12 @@ Partial Class UserControl1
         Me.RéinitialiserLétatToolStripMenuItem.Size = New System.Drawing.Size(222, 26)
         Me.RéinitialiserLétatToolStripMenuItem.Text = "Réinitialiser l'état"
         '
-        'RapellerToolStripMenuItem
+        'RappelerToolStripMenuItem
         '
-        Me.RapellerToolStripMenuItem.Image = My.Resources.Resources.icons8_téléphone_16
-        Me.RapellerToolStripMenuItem.Name = "RapellerToolStripMenuItem"
-        Me.RapellerToolStripMenuItem.Size = New System.Drawing.Size(222, 26)
-        Me.RapellerToolStripMenuItem.Text = "Rappeler"
+        Me.RappelerToolStripMenuItem.Image = My.Resources.Resources.icons8_téléphone_16
+        Me.RappelerToolStripMenuItem.Name = "RappelerToolStripMenuItem"
+        Me.RappelerToolStripMenuItem.Size = New System.Drawing.Size(222, 26)
+        Me.RappelerToolStripMenuItem.Text = "Rappeler"
         '
         'OuvrirLeContactToolStripMenuItem
         '
@@ -867,7 +867,7 @@ Partial Class UserControl1
     Friend WithEvents ToolStripMenuActionLoad As ToolStripMenuItem
     Friend WithEvents ToolStripMenuActionContact As ToolStripMenuItem
     Friend WithEvents RéinitialiserLétatToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents RapellerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RappelerToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents OuvrirLeContactToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents InformationsSurLeNuméroToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripButtonCreerContact As ToolStripButton

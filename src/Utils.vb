@@ -35,11 +35,11 @@ Module Utils
     Public collContactsNameByPhone As Collection
     Public collContactsFull As Collection
     '
-    Public collPhone_1 As Collection
-    Public collPhone_2 As Collection
-    Public collPhone_3 As Collection
-    Public collPhone_4 As Collection
-    Public collPhone_5 As Collection
+    Public collPhoneBusiness As Collection
+    Public collPhoneBusiness2 As Collection
+    Public collPhoneHome As Collection
+    Public collPhoneHome2 As Collection
+    Public collPhoneMobile As Collection
 
     Public CanCheckBox As Boolean
     Public CancelALL As Boolean
@@ -1326,26 +1326,26 @@ Error_Handler:
     '*/
     Private Function GetContactPhoneFromEmailMemory(ByVal EmailContact As String, ByVal EditIt As Boolean) As String
         GetContactPhoneFromEmailMemory = ""
-        If collPhone_1 Is Nothing Then LoadContactsPhoneNumber()
-        If KeyExist(collPhone_1, EmailContact, GetContactPhoneFromEmailMemory) Then
+        If collPhoneBusiness Is Nothing Then LoadContactsPhoneNumber()
+        If KeyExist(collPhoneBusiness, EmailContact, GetContactPhoneFromEmailMemory) Then
             Exit Function
         End If
-        If KeyExist(collPhone_2, EmailContact, GetContactPhoneFromEmailMemory) Then
+        If KeyExist(collPhoneBusiness2, EmailContact, GetContactPhoneFromEmailMemory) Then
             Exit Function
         End If
-        If KeyExist(collPhone_3, EmailContact, GetContactPhoneFromEmailMemory) Then
+        If KeyExist(collPhoneHome, EmailContact, GetContactPhoneFromEmailMemory) Then
             Exit Function
         End If
-        If KeyExist(collPhone_4, EmailContact, GetContactPhoneFromEmailMemory) Then
+        If KeyExist(collPhoneHome2, EmailContact, GetContactPhoneFromEmailMemory) Then
             Exit Function
         End If
-        If KeyExist(collPhone_5, EmailContact, GetContactPhoneFromEmailMemory) Then
+        If KeyExist(collPhoneMobile, EmailContact, GetContactPhoneFromEmailMemory) Then
             Exit Function
         End If
     End Function
 
     Public Sub EditContactNotesFromTel(ByVal aTel As String)
-        If collPhone_1 Is Nothing Then LoadContactsPhoneNumber()
+        If collPhoneBusiness Is Nothing Then LoadContactsPhoneNumber()
 
         Dim mItems As Outlook.Items
         Dim mContact As Outlook.ContactItem
@@ -1480,7 +1480,7 @@ ContactNotFound:
                     Phone = CleanPhoneNumber(objContact.BusinessTelephoneNumber)
 
                     '/* Write the contact name as key of the contacts phones collection along with their phone value */
-                    AddInCOll(collPhone_1, BusinessEmail, Phone)
+                    AddInCOll(collPhoneBusiness, BusinessEmail, Phone)
 
                     AddInCOll(collContactsNameByPhone, Phone, objContact.FullName & "#" & Phone & "#" & BusinessEmail & "#" & objContact.CompanyName)
 
@@ -1493,7 +1493,7 @@ ContactNotFound:
                 End If
                 If objContact.Business2TelephoneNumber <> "" Then
                     Phone = CleanPhoneNumber(objContact.Business2TelephoneNumber)
-                    AddInCOll(collPhone_2, BusinessEmail, Phone)
+                    AddInCOll(collPhoneBusiness2, BusinessEmail, Phone)
 
                     AddInCOll(collContactsNameByPhone, Phone, objContact.FullName & "#" & Phone & "#" & BusinessEmail & "#" & objContact.CompanyName)
 
@@ -1504,7 +1504,7 @@ ContactNotFound:
                 End If
                 If objContact.HomeTelephoneNumber <> "" Then
                     Phone = CleanPhoneNumber(objContact.HomeTelephoneNumber)
-                    AddInCOll(collPhone_3, BusinessEmail, Phone)
+                    AddInCOll(collPhoneHome, BusinessEmail, Phone)
 
                     AddInCOll(collContactsNameByPhone, Phone, objContact.FullName & "#" & Phone & "#" & BusinessEmail & "#" & objContact.CompanyName)
 
@@ -1515,7 +1515,7 @@ ContactNotFound:
                 End If
                 If objContact.Home2TelephoneNumber <> "" Then
                     Phone = CleanPhoneNumber(objContact.Home2TelephoneNumber)
-                    AddInCOll(collPhone_4, BusinessEmail, Phone)
+                    AddInCOll(collPhoneHome2, BusinessEmail, Phone)
 
                     AddInCOll(collContactsNameByPhone, Phone, objContact.FullName & "#" & Phone & "#" & BusinessEmail & "#" & objContact.CompanyName)
 
@@ -1526,7 +1526,7 @@ ContactNotFound:
                 End If
                 If objContact.MobileTelephoneNumber <> "" Then
                     Phone = CleanPhoneNumber(objContact.MobileTelephoneNumber)
-                    AddInCOll(collPhone_5, BusinessEmail, Phone)
+                    AddInCOll(collPhoneMobile, BusinessEmail, Phone)
 
                     AddInCOll(collContactsNameByPhone, Phone, objContact.FullName & "#" & Phone & "#" & BusinessEmail & "#" & objContact.CompanyName)
 
@@ -1540,31 +1540,31 @@ ContactNotFound:
                 If BusinessEmail <> "" Then
                     If objContact.BusinessTelephoneNumber <> "" Then
                         Phone = CleanPhoneNumber(objContact.BusinessTelephoneNumber)
-                        AddInCOll(collPhone_1, BusinessEmail, Phone)
+                        AddInCOll(collPhoneBusiness, BusinessEmail, Phone)
                         collContactsFull.Add(objContact.FullName & "#" & Phone & "#" & objContact.Email2Address & "#" & objContact.ConversationID)
                     End If
 
                     If objContact.Business2TelephoneNumber <> "" Then
                         Phone = CleanPhoneNumber(objContact.Business2TelephoneNumber)
-                        AddInCOll(collPhone_2, BusinessEmail, Phone)
+                        AddInCOll(collPhoneBusiness2, BusinessEmail, Phone)
                         collContactsFull.Add(objContact.FullName & "#" & Phone & "#" & objContact.Email2Address & "#" & objContact.ConversationID)
                     End If
 
                     If objContact.HomeTelephoneNumber <> "" Then
                         Phone = CleanPhoneNumber(objContact.HomeTelephoneNumber)
-                        AddInCOll(collPhone_3, BusinessEmail, Phone)
+                        AddInCOll(collPhoneHome, BusinessEmail, Phone)
                         collContactsFull.Add(objContact.FullName & "#" & Phone & "#" & objContact.Email2Address & "#" & objContact.ConversationID)
                     End If
 
                     If objContact.Home2TelephoneNumber <> "" Then
                         Phone = CleanPhoneNumber(objContact.Home2TelephoneNumber)
-                        AddInCOll(collPhone_4, BusinessEmail, Phone)
+                        AddInCOll(collPhoneHome2, BusinessEmail, Phone)
                         collContactsFull.Add(objContact.FullName & "#" & Phone & "#" & objContact.Email2Address & "#" & objContact.ConversationID)
                     End If
 
                     If objContact.MobileTelephoneNumber <> "" Then
                         Phone = CleanPhoneNumber(objContact.MobileTelephoneNumber)
-                        AddInCOll(collPhone_5, BusinessEmail, Phone)
+                        AddInCOll(collPhoneMobile, BusinessEmail, Phone)
                         collContactsFull.Add(objContact.FullName & "#" & Phone & "#" & objContact.Email2Address & "#" & objContact.ConversationID)
                     End If
 

@@ -26,7 +26,7 @@ Public Class Sandbox
         Utils.collContactsPhone = Nothing
         Utils.collContactsNameByPhone = Nothing
         Utils.collContactsFull = Nothing
-        Utils.collPhone_1 = Nothing
+        Utils.collPhoneBusiness = Nothing
         ThisAddIn._timer = Nothing
     End Sub
 

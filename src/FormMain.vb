@@ -76,12 +76,12 @@ Public Class FormMain
         Dim aFolder As String
         FolderBrowserDialog1.ShowDialog()
         On Error Resume Next
-        If FolderBrowserDialog1.SelectedPath.ToString() <> "" Then
-            If Mid(FolderBrowserDialog1.SelectedPath.ToString(), Len(FolderBrowserDialog1.SelectedPath.ToString()), 1) <> "\" Then
-                aFolder = FolderBrowserDialog1.SelectedPath.ToString() & "\"
+        If FolderBrowserDialog1.SelectedPath <> "" Then
+            If Mid(FolderBrowserDialog1.SelectedPath, Len(FolderBrowserDialog1.SelectedPath), 1) <> "\" Then
+                aFolder = FolderBrowserDialog1.SelectedPath & "\"
                 aTextbox.Text = aFolder
             Else
-                aFolder = FolderBrowserDialog1.SelectedPath.ToString()
+                aFolder = FolderBrowserDialog1.SelectedPath
                 aTextbox.Text = aFolder
             End If
         End If
@@ -92,8 +92,8 @@ Public Class FormMain
         Dim aFolder As String
         OpenFileDialog1.ShowDialog()
         On Error Resume Next
-        If OpenFileDialog1.FileName.ToString() <> "" Then
-            aFolder = OpenFileDialog1.FileName.ToString()
+        If OpenFileDialog1.FileName <> "" Then
+            aFolder = OpenFileDialog1.FileName
             aTextbox.Text = aFolder
         End If
         On Error GoTo 0
@@ -170,9 +170,9 @@ Public Class FormMain
         FolderBrowserDialog1.ShowDialog()
 
 
-        If FolderBrowserDialog1.SelectedPath.ToString() <> "" Then
-            If Mid(FolderBrowserDialog1.SelectedPath.ToString(), Len(FolderBrowserDialog1.SelectedPath.ToString()), 1) <> "\" Then
-                aFolder = FolderBrowserDialog1.SelectedPath.ToString() & "\"
+        If FolderBrowserDialog1.SelectedPath <> "" Then
+            If Mid(FolderBrowserDialog1.SelectedPath, Len(FolderBrowserDialog1.SelectedPath), 1) <> "\" Then
+                aFolder = FolderBrowserDialog1.SelectedPath & "\"
                 TextBoxPathModelesMsg.Text = VerifRepertoire((aFolder & "modeles\"), True)
                 TextBoxPathPj.Text = VerifRepertoire((aFolder & "pj\"), True)
                 TextBoxPathNotes.Text = VerifRepertoire((aFolder & "notes\"), True)

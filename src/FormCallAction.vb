@@ -121,7 +121,7 @@ Public Class FormCallAction
 
    End Sub
 
-   Private Sub ButtonSave_Click_1(sender As Object, e As EventArgs) Handles ButtonSave.Click
+   Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
       SaveAndClose()
       Exit Sub
 

@@ -69,7 +69,7 @@ Public Class FormMain
         SelRep(TextBoxPathNotes)
     End Sub
 
-    Private Sub ButtonSelRepAutomatisation_Click_1(sender As Object, e As EventArgs) Handles ButtonSelRepAutomatisation.Click
+    Private Sub ButtonSelRepAutomatisation_Click(sender As Object, e As EventArgs) Handles ButtonSelRepAutomatisation.Click
         SelRep(TextBoxPathModelesMsg)
     End Sub
     Private Sub SelRep(aTextbox As TextBox)
@@ -98,7 +98,7 @@ Public Class FormMain
         End If
         On Error GoTo 0
     End Sub
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         SelRep(TextBoxPathPj)
     End Sub
 
@@ -157,7 +157,7 @@ Public Class FormMain
         MsgBox("Paramètres enregistrés !", MsgBoxStyle.Information)
     End Sub
 
-    Private Sub ButtonSipExe_Click_1(sender As Object, e As EventArgs) Handles ButtonSipExe.Click
+    Private Sub ButtonSipExe_Click(sender As Object, e As EventArgs) Handles ButtonSipExe.Click
         SelFile(TextBoxSipExe)
     End Sub
 
@@ -494,7 +494,7 @@ Public Class FormMain
         ForcePlugin()
     End Sub
 
-    Private Sub Button10_Click_1(sender As Object, e As EventArgs) Handles Button10.Click
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
         TextBoxSipExeCall.Text = "C:\Program Files (x86)\CRM Connect\IntegratorHelper.exe"
     End Sub
 

@@ -253,7 +253,7 @@ Public Class FormNotes
         Exit Sub
     End Sub
 
-    Private Sub ToolStripButton1_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         If Not (FontDialog1.ShowDialog() = DialogResult.Cancel) Then
             RichTextBox1.SelectionFont = FontDialog1.Font
         End If

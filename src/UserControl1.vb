@@ -1205,7 +1205,7 @@ Public Class UserControl1
         ShellExecuteMitarix(ButtonPath.Text)
     End Sub
 
-    Private Sub ListViewFiles_SelectedIndexChanged_2(sender As Object, e As EventArgs) Handles ListViewFiles.SelectedIndexChanged
+    Private Sub ListViewFiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListViewFiles.SelectedIndexChanged
 
     End Sub
 

@@ -66,7 +66,6 @@ Public Class FormSms
         Dim Url As Uri
         Dim reponse As String
         Dim pReponse As String = ""
-        Dim N As Long = 0
         Dim code_reponse() As String
         Dim webClient As New System.Net.WebClient
         Dim pChaine As String

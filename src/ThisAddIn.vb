@@ -185,14 +185,12 @@ Public NotInheritable Class ThisAddIn
             Utils.LoadContactsPhoneNumber(False)
         End If
         Dim myNewCompany As String = ""
-        Dim myNewNOM As String = ""
         Dim myTempNumero As String = ""
         ' The DATABASE entry comes first. The contact cache is used only when it gives nothing,
         ' with "#" field 3 as the company.
         myNewCompany = Utils.ReadIniFile(Utils.Get_iniDatabase, "DATABASE", Tel, "")
         If myNewCompany = "" Then ' basé par antériorité
             If Utils.KeyExist(Utils.collContactsNameByPhone, Tel, myTempNumero) Then
-                myNewNOM = Split(myTempNumero, "#")(2)
                 myNewCompany = Split(myTempNumero, "#")(3)
             End If
         End If

@@ -1404,12 +1404,9 @@ ContactNotFound:
         On Error GoTo error_handler
 
         Dim objNS As Outlook.NameSpace
-        Dim objfolder As Outlook.Folder
-        Dim objItems As Object
         Dim objContact As Outlook.ContactItem
         Dim myNewFolder2 As Outlook.Folder
         Dim ctITEM As Long
-        Dim myEmail As String
 
 
         objNS = getOutlook.Session
@@ -1649,13 +1646,9 @@ error_handler:
     End Function
 
     Public Sub ClasserEmail()
-        Dim olExplorer As Outlook.Explorer
         Dim Selections As Object
-        Dim mItems As Outlook.Items
         Dim mMail As Outlook.MailItem
-        Dim NbreItem As Long
-        Dim i As Long
-        Dim mItemsInit As Long, MailFolder As Outlook.Folder
+        Dim MailFolder As Outlook.Folder
         Dim mEmail As String
         Dim obj As Object
 
@@ -1757,12 +1750,12 @@ ContinueForEach:
     Public Function CheckForNewVersion() As String
         On Error Resume Next
 
-        Dim File As New WebClient
+        Dim myClient As New WebClient
         Dim pagehtml As Byte()
         Dim adresse As New Uri(Get_Update_URL() & "version.txt")
         Dim html As String
 
-        pagehtml = File.DownloadData(adresse)
+        pagehtml = myClient.DownloadData(adresse)
         html = System.Text.Encoding.ASCII.GetString(pagehtml)
 
 

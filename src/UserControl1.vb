@@ -560,8 +560,8 @@ Public Class UserControl1
     ''' case-insensitively. The value is shown in an InputBox so it can be copied.
     ''' </summary>
     Private Sub ToolStrip1_DoubleClick(sender As Object, e As EventArgs) Handles ToolStrip1.DoubleClick
-        Dim toi As String = InputBox("Command ?")
-        Select Case LCase(toi)
+        Dim myCommand As String = InputBox("Command ?")
+        Select Case LCase(myCommand)
             Case "getinifile"
                 InputBox("", , "GetIniFile=" & GetIniFile())
             Case LCase("Get_Sip_ExePath")

@@ -1092,7 +1092,7 @@ Module Utils
     Public Function GetSelectText() As String
         GetSelectText = ""
         Dim obj As Object
-        Dim explorer As Object
+        Dim selectedItem As Object
         Dim insp As Object
         Dim doc As Object
         Dim selection As String
@@ -1105,9 +1105,9 @@ Module Utils
         End If
         On Error GoTo 0
 
-        explorer = obj.ActiveExplorer.Selection.Item(1)
+        selectedItem = obj.ActiveExplorer.Selection.Item(1)
 
-        With explorer
+        With selectedItem
             insp = .GetInspector
             doc = insp.WordEditor
             If doc.Application.Selection Is Nothing = False Then
@@ -1119,7 +1119,7 @@ Module Utils
         If Stringtolong(selection) > 0 Then
             GetSelectText = selection
         End If
-        explorer = Nothing
+        selectedItem = Nothing
         obj = Nothing
         insp = Nothing
         doc = Nothing
